@@ -558,7 +558,7 @@ Partial Public Class Form1
         Dim tx_request As Byte()
 
 
-        tcpClient.Connect("169.254.1.1", 2000)
+        tcpClient.Connect(lamp_ip, 2000)
 
         stream_dev = tcpClient.GetStream
 
@@ -639,7 +639,7 @@ Partial Public Class Form1
 
         Dim tcpClient As New System.Net.Sockets.TcpClient
 
-        tcpClient.Connect("169.254.1.1", 2000)
+        tcpClient.Connect(lamp_ip, 2000)
         Dim stream_dev As NetworkStream
 
 
@@ -684,7 +684,7 @@ Partial Public Class Form1
     Public Sub Button79_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button79.Click
 
         Dim tcpClient As New System.Net.Sockets.TcpClient
-        tcpClient.Connect("169.254.1.1", 2000)
+        tcpClient.Connect(lamp_ip, 2000)
 
     End Sub
 

@@ -29,9 +29,10 @@ Partial Public Class Form1
     Friend WithEvents GroupBox55 As System.Windows.Forms.GroupBox
 
     Public portcomname As String
-    Public monthday() As Integer
-    Public timeofday() As Integer
-    Public levelofday() As Integer
+    Public lamp_ip As String
+    Public monthday(31) As Integer
+    Public timeofday(40) As Integer
+    Public levelofday(40) As Integer
 
     Public styczen, luty, marzec, kwiecien, maj, czerwiec, lipiec, sierpien, wrzesien, listopad, pazdziernik, grudzien As Integer
     Public enable_tcrit As Byte
@@ -46,7 +47,7 @@ Partial Public Class Form1
     End Sub
 
     'do zapisania nastawów przy zamykaniu programu
-    Private Sub Form1_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Form1_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' A failed write only shows a message; closing still goes on.
         On Error GoTo errorhandler
@@ -81,7 +82,7 @@ errorhandler:
     End Sub
 
     'To jest funkcja ładowania formy
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         VIBlend.Utilities.Licensing.LicenseContent = "YOUR_VIBLEND_LICENSE_KEY"
         Dim index As Byte
         Dim ini As IniFile
@@ -119,6 +120,10 @@ errorhandler:
         ' Val reads only a leading number, so the "no data" default or any other non-numeric text
         ' gives 0.
         enable_tcrit = Val(temp)
+
+        ' The TCP jobs connect to this address; the lamp answers at 169.254.1.1 unless the file
+        ' names another.
+        lamp_ip = ini.GetString("Settings", "Lamp_ip", "169.254.1.1")
 
 
         styczen = 100
