@@ -86,8 +86,7 @@ Partial Public Class Form1
 
         DateTimePicker1.Update()
         DateTimePicker2.Update()
-        ' UpButton changes the value by one Increment rather than only repainting it.
-        NumericUpDown5.UpButton()
+        NumericUpDown5.Update()
 
     End Sub
 
@@ -281,14 +280,14 @@ Partial Public Class Form1
 
         If Not CheckBox9.Checked Then
 
-            Chart1.Series("T5").Points.Clear()
+            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
 
         End If
 
         If CheckBox9.Checked Then
 
 
-            Chart1.Series("T5").Points.Clear()
+            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
 
 
             convert_time_int(DateTimePicker8.Text)

@@ -121,14 +121,12 @@ Partial Public Class Form1
     End Sub
 
     Private Sub DateTimePicker20_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker20.ValueChanged
-        ' The six picker handlers below are identical apart from which series they clear, so any
-        ' change to the drawing must be made in all six. Nothing is redrawn while CheckBox9 is
+        ' The six picker handlers below are identical, so any change to the drawing must be made
+        ' in all six. Nothing is redrawn while CheckBox9 is
         ' unchecked.
         If CheckBox9.Checked = True Then
 
-            ' Only T5_2 is cleared here; T5, T5_3 and T5_4 get their points appended to whatever
-            ' they already hold.
-            Chart1.Series("T5_2").Points.Clear()
+            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
 
             ' convert_time_int leaves its result in the shared int_time, so each value is copied
             ' right after its own call before the next call overwrites it. Pairs are
@@ -225,8 +223,7 @@ Partial Public Class Form1
     Private Sub DateTimePicker19_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker19.ValueChanged
         If CheckBox9.Checked = True Then
 
-            ' Same as the DateTimePicker20 handler; only T5_2 is cleared.
-            Chart1.Series("T5_2").Points.Clear()
+            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
 
             convert_time_int(DateTimePicker8.Text)
             Dim x1 As Integer = int_time
@@ -309,8 +306,7 @@ Partial Public Class Form1
     Private Sub DateTimePicker22_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker22.ValueChanged
         If CheckBox9.Checked = True Then
 
-            ' Same drawing as the DateTimePicker20 handler, but only T5_3 is cleared.
-            Chart1.Series("T5_3").Points.Clear()
+            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
 
             convert_time_int(DateTimePicker8.Text)
             Dim x1 As Integer = int_time
@@ -393,8 +389,7 @@ Partial Public Class Form1
     Private Sub DateTimePicker21_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker21.ValueChanged
         If CheckBox9.Checked = True Then
 
-            ' Same as the DateTimePicker22 handler; only T5_3 is cleared.
-            Chart1.Series("T5_3").Points.Clear()
+            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
 
             convert_time_int(DateTimePicker8.Text)
             Dim x1 As Integer = int_time
@@ -477,8 +472,7 @@ Partial Public Class Form1
     Private Sub DateTimePicker24_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker24.ValueChanged
         If CheckBox9.Checked = True Then
 
-            ' Same drawing as the DateTimePicker20 handler, but only T5_4 is cleared.
-            Chart1.Series("T5_4").Points.Clear()
+            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
 
             convert_time_int(DateTimePicker8.Text)
             Dim x1 As Integer = int_time
@@ -561,8 +555,7 @@ Partial Public Class Form1
     Private Sub DateTimePicker23_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker23.ValueChanged
         If CheckBox9.Checked = True Then
 
-            ' Same as the DateTimePicker24 handler; only T5_4 is cleared.
-            Chart1.Series("T5_4").Points.Clear()
+            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
 
             convert_time_int(DateTimePicker8.Text)
             Dim x1 As Integer = int_time
@@ -655,7 +648,7 @@ Partial Public Class Form1
             NumericUpDown5.Enabled = False
             DateTimePicker1.Update()
             DateTimePicker2.Update()
-            NumericUpDown5.UpButton()
+            NumericUpDown5.Update()
             Label107.Text = "Yes"
             Label107.Update()
 

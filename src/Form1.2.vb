@@ -199,7 +199,7 @@ Partial Public Class Form1
                 NumericUpDown5.Enabled = False
                 DateTimePicker1.Update()
                 DateTimePicker2.Update()
-                NumericUpDown5.UpButton()
+                NumericUpDown5.Update()
                 Label107.Text = "Yes" : Label107.Update()
             End If
 

@@ -78,16 +78,44 @@ Public Module App
         Assert.Empty(answers)
     End Sub
 
-    ''' <summary>Brings the tabs that hold the control to the front, then clicks it.</summary>
-    Public Sub Click(control As Control)
+    ''' <summary>Brings the tabs that hold the control to the front.</summary>
+    Public Sub ShowPage(control As Control)
         Dim parent As Control = control.Parent
         While parent IsNot Nothing
             If TypeOf parent Is TabPage Then CType(parent.Parent, TabControl).SelectedTab = CType(parent, TabPage)
             parent = parent.Parent
         End While
         Application.DoEvents()
+    End Sub
+
+    ''' <summary>Brings the control's page to the front and clicks it.</summary>
+    Public Sub Click(control As Control)
+        ShowPage(control)
         Assert.True(control.Enabled, control.Name & " is disabled")
         CType(control, IButtonControl).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Connects to the lamp stand-in as the user does: its port in the box, then Connect.</summary>
+    Public Sub Connect(form As DrasaRex.Form1, lamp As Lamp)
+        form.ComboBox1.Text = lamp.Port
+        Click(form.Button2)
+        Assert.True(form.SerialPort1.IsOpen)
+    End Sub
+
+    ''' <summary>Lets the window run for a while, its timers included.</summary>
+    Public Sub Wait(milliseconds As Integer)
+        Dim until As Date = Now.AddMilliseconds(milliseconds)
+        While Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Moves a slider as the user drags it, so that it raises Scroll.</summary>
+    Public Sub Scroll(slider As TrackBar, value As Integer)
+        slider.Value = value
+        GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(slider, {EventArgs.Empty})
         Application.DoEvents()
     End Sub
 
@@ -205,17 +233,26 @@ Public Class Lamp
 
     ''' <summary>Puts values in the lamp's memory before a test, over the lamp's TCP side.</summary>
     Public Sub SetMemory(ParamArray pairs() As String)
+        For Each pair As String In pairs
+            Send("2", pair.Split("="c)(0), pair.Split("="c)(1))
+        Next
+    End Sub
+
+    ''' <summary>Sends one command over the lamp's TCP side and gives its reply.</summary>
+    Public Function Send(ParamArray fields() As String) As String
         Using client As New TcpClient("127.0.0.1", 2000)
             Dim stream As NetworkStream = client.GetStream()
-            For Each pair As String In pairs
-                Dim parts() As String = pair.Split("="c)
-                Dim command() As Byte = Text.Encoding.ASCII.GetBytes("#2" & vbCr & parts(0) & vbCr & parts(1) & vbCr)
-                stream.Write(command, 0, command.Length)
-                While stream.ReadByte() <> 26
-                End While
-            Next
+            Dim command() As Byte = Text.Encoding.ASCII.GetBytes("#" & String.Join(vbCr, fields) & vbCr)
+            stream.Write(command, 0, command.Length)
+            Dim reply As New Text.StringBuilder
+            Dim b As Integer = stream.ReadByte()
+            While b <> 26
+                reply.Append(ChrW(b))
+                b = stream.ReadByte()
+            End While
+            Return reply.ToString()
         End Using
-    End Sub
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         [Stop]()
