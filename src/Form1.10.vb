@@ -521,7 +521,7 @@ Partial Public Class Form1
 
 
             VProgressBar2.Minimum = 32
-            VProgressBar2.Maximum = 832
+            VProgressBar2.Maximum = 890
 
 
             i = 32

@@ -62,6 +62,10 @@ Public Module App
             AddHandler watcher.Tick, AddressOf Answer
             watcher.Start()
         End If
+        ' A test that failed may have left its windows open.
+        For Each leftover As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            leftover.Close()
+        Next
         answers.Clear()
         unexpected.Clear()
         Dim form As DrasaRex.Form1 = DrasaRex.My.MyProject.Forms.Form1
@@ -224,7 +228,8 @@ Public Class Lamp
     Public Function Memory() As Dictionary(Of String, String)
         Dim result As New Dictionary(Of String, String)
         If File.Exists(MemoryFile) Then
-            For Each line As String In File.ReadAllLines(MemoryFile)
+            ' A value sent with a line break in it (RichTextBox text under Mono) spans two lines.
+            For Each line As String In File.ReadAllLines(MemoryFile).Where(Function(l) l.Contains("="))
                 result(line.Substring(0, line.IndexOf("="c))) = line.Substring(line.IndexOf("="c) + 1)
             Next
         End If
