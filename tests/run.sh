@@ -12,4 +12,4 @@ xvfb=$!
 trap 'kill $xvfb' EXIT
 sleep 1
 export DISPLAY=:97 MONO_IOMAP=all MONO_CONFIG="$PWD/mono-serial.config"
-mono "$out/xunit.console.exe" "$out/DrasaRex.Tests.dll" -parallel none -noshadow "$@"
+mono "$out/xunit.console.exe" "$out/DrasaRex.Tests.dll" -parallel none -noshadow "$@" < /dev/null
