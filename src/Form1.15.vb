@@ -122,8 +122,7 @@ Partial Public Class Form1
 
     Private Sub DateTimePicker20_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker20.ValueChanged
         ' The six picker handlers below are identical, so any change to the drawing must be made
-        ' in all six. Nothing is redrawn while CheckBox9 is
-        ' unchecked.
+        ' in all six. Nothing is redrawn while CheckBox9 is unchecked.
         If CheckBox9.Checked = True Then
 
             For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next

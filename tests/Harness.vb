@@ -141,7 +141,7 @@ Public Module App
 
     ''' <summary>Types a file name into a file dialog and presses its Open or Save button.</summary>
     Public Sub ChooseFile(dialog As Form, fileName As String)
-        Dim box As ComboBox = AllControls(dialog).OfType(Of ComboBox)().First(Function(c) c.Name = "fileNameComboBox" OrElse c.Parent Is dialog AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+        Dim box As ComboBox = AllControls(dialog).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
         box.Text = fileName
         Dim button As Button = AllControls(dialog).OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", "")))
         button.PerformClick()
