@@ -1,9 +1,5 @@
 ' Test helpers: the program's windows on one UI thread, its dialogs answered as a person answers
 ' them, and the lamp stand-in (stubs/Lamp) as a process with its own memory file.
-Imports System.IO
-Imports System.Net.Sockets
-Imports System.Runtime.ExceptionServices
-Imports System.Threading
 
 ''' <summary>
 ''' Runs test code on one thread with a message loop, where the program's forms and their default

@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>Issue "PAR scenario, program, preset, channel and effect jobs": the PAR scenario page.</summary>
 Public Class ScenarioTests
     Implements IClassFixture(Of Lamp)

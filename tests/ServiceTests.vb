@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>Issue "Service jobs: reset, firmware upload, erase, factory defaults, backup and restore, lamp wear".</summary>
 Public Class ServiceTests
     Implements IClassFixture(Of Lamp)

@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>Issue "Form1's window": Load, FormClosing and the menu.</summary>
 Public Class StartTests
 

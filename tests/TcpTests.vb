@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>Issue "TCP/IP jobs": the program talks to the lamp at MIREREX.ini's Lamp_ip (127.0.0.1 here).</summary>
 Public Class TcpTests
     Implements IClassFixture(Of Lamp)

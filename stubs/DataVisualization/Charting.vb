@@ -2,9 +2,6 @@
 ' (adding a ChartArea or Series throws NotImplementedException there). It keeps the points it
 ' is given and draws every series as a line on the first chart area's axes; only the members
 ' DrasaRex uses are here.
-Imports System.Collections.ObjectModel
-Imports System.Drawing
-Imports System.Windows.Forms
 
 Namespace System.Windows.Forms.DataVisualization.Charting
 

@@ -21,14 +21,6 @@
 '   upload EOT N bytes             the upload ended and N bytes were kept
 '   error TEXT                     something failed (at start the lamp then exits with code 1)
 
-Imports System.Collections.Generic
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Runtime.InteropServices
-Imports System.Text
-Imports System.Threading
-
 Module Lamp
 
     Const FirmwareVersion As String = "12"

@@ -1,7 +1,6 @@
 ' Stand-in for the VIBlend.Utilities and VIBlend.WinForms.Controls libraries, which no
 ' registry serves. Each control is the Windows Forms control it stands for, with the few
 ' members DrasaRex uses; it draws as that plain control, not with VIBlend's themes.
-Imports System.Windows.Forms
 
 Namespace VIBlend.Utilities
 
