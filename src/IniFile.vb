@@ -16,9 +16,8 @@ Public Class IniFile
             Dim text As String = line.Trim()
             If text.StartsWith("[") AndAlso text.EndsWith("]") Then
                 current = text.Substring(1, text.Length - 2)
-            ElseIf SameName(current, section) AndAlso text.Contains("=") Then
-                Dim parts() As String = text.Split("="c)
-                If SameName(parts(0).Trim(), key) Then Return text.Substring(text.IndexOf("="c) + 1).Trim()
+            ElseIf SameName(current, section) AndAlso SameName(KeyOf(text), key) Then
+                Return text.Substring(text.IndexOf("="c) + 1).Trim()
             End If
         Next
         Return defaultValue
@@ -36,7 +35,7 @@ Public Class IniFile
                 current = text.Substring(1, text.Length - 2)
                 If SameName(current, section) Then sectionEnd = i + 1
             ElseIf SameName(current, section) Then
-                If text.Contains("=") AndAlso SameName(text.Split("="c)(0).Trim(), key) Then
+                If SameName(KeyOf(text), key) Then
                     lines(i) = key & "=" & value
                     IO.File.WriteAllLines(path, lines)
                     Exit Sub
@@ -51,6 +50,12 @@ Public Class IniFile
         lines.Insert(sectionEnd, key & "=" & value)
         IO.File.WriteAllLines(path, lines)
     End Sub
+
+    ' The key of a Key=Value line; Nothing for any other line.
+    Private Shared Function KeyOf(ByVal text As String) As String
+        If Not text.Contains("=") Then Return Nothing
+        Return text.Substring(0, text.IndexOf("="c)).Trim()
+    End Function
 
     Private Shared Function SameName(ByVal a As String, ByVal b As String) As Boolean
         Return String.Equals(a, b, StringComparison.OrdinalIgnoreCase)

@@ -6,7 +6,6 @@
 Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public Enum SeriesChartType
-        Point
         Line
     End Enum
 
