@@ -298,7 +298,7 @@ Partial Public Class Form1
     Private Sub Button65_Click(sender As Object, e As EventArgs) Handles Button65.Click
         RTB1.Text = RTB1.Text & "Memory backup encoding. Please wait.." & Chr(13)
         RTB1.Refresh()
-        RichTextBox1.Clear()
+        RichTextBox5.Clear()
         VProgressBar1.Minimum = 2
         VProgressBar1.Maximum = 1224
         GroupBox27.Text = "Memory backup progress"
@@ -379,11 +379,11 @@ Partial Public Class Form1
         ReDim Preserve result(count)
         Dim ss As Integer = 0
 
-        VProgressBar1.Maximum = 510
+        VProgressBar1.Maximum = 511
         VProgressBar1.Minimum = 0
 
         'MAIN LOOP
-        For x As Long = 0 To 510
+        For x As Long = 0 To 511
             VProgressBar1.Value = x
             VProgressBar1.Update()
             strText = result(x)
@@ -506,9 +506,11 @@ Partial Public Class Form1
             mm = Mid(Index, 17, 2)
             h = CInt(Val(hh))
             ' The new row starts and ends one minute after the selected row's end. For example, an
-            ' end of "06:30" gives "06:31   06:31".
+            ' end of "06:30" gives "06:31   06:31", "10:59" gives "11:00" and "23:59" gives "00:00".
             m = CInt(Val(mm) + 1)
             s = h * 60 + m
+            h = (s \ 60) Mod 24
+            m = s Mod 60
 
             read_item()
             r = Format(h, "00")

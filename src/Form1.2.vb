@@ -58,7 +58,7 @@ Partial Public Class Form1
         Dim m As Byte
         Dim s, ss As Integer
         Dim qfase As String
-        Dim moon As Byte
+        Dim moon As Integer
         Dim d As Integer
         Dim diff As TimeSpan
         Dim result As String
@@ -83,11 +83,10 @@ Partial Public Class Form1
             Dim dz As Date = Today
             Dim d2 As Date = DateTimePicker5.Value
             diff = dz - d2
-            ' diff.Days goes into a Byte, so it must be 0..255. A picker date in the future or
-            ' more than 255 days back overflows and jumps to err_jmp.
             moon = diff.Days
-            ' Mod 29 gives 0..28. Day 0 matches no Case, leaves the image as it was, and leaves
-            ' Label53 showing the day count. Example: 45 days gives 16.
+            ' Mod 29 gives 0..28, or a negative day for a picker date in the future. Day 0 and
+            ' negative days match no Case, leave the image as it was, and leave Label53 showing the
+            ' day count. Example: 45 days gives 16.
             moon = moon Mod 29
             Label52.Text = DateTimePicker5.Value : Label52.Update()
             ' Label53 first shows the raw day count. One of the phase blocks below overwrites it.
@@ -242,8 +241,7 @@ Partial Public Class Form1
 
         Exit Sub
 
-' Errors from connect(), such as a busy or missing port, and Byte overflow in the moon calculation
-' all end up here.
+' Errors from connect(), such as a busy or missing port, end up here.
 err_jmp:
         RTB1.Text = RTB1.Text + "Please check manufacturer website for latest firmware and download if available. "
         RTB1.Refresh()

@@ -396,7 +396,7 @@ Partial Public Class Form1
         VProgressBar1.Maximum = asplit.Length - 1
         VProgressBar1.Minimum = 0
 
-        For i As Byte = 0 To asplit.Length - 1
+        For i As Integer = 0 To asplit.Length - 1
 
             ' The bar runs from 0 to the index of the last entry, so it reaches its maximum as the
             ' last value is sent.

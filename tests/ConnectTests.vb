@@ -43,6 +43,13 @@ Public Class ConnectTests
                    For Each button In {form.Button5, form.Button16, form.Button17, form.Button18, form.Button23, form.Button25, form.Button26, form.Button6, form.Button7, form.Button1}
                        Assert.False(button.Enabled, button.Name)
                    Next
+
+                   ' A moon date more than 255 days back still gives its phase and the settings.
+                   lamp.SetMemory("4=480")
+                   form.DateTimePicker5.Value = Today.AddDays(-300)
+                   App.Click(form.Button2)
+                   Assert.Equal({"10", "1st quarter"}, {form.Label55.Text, form.Label53.Text})
+                   Assert.Equal("08:00", form.DateTimePicker1.Text)
                    App.Close(form)
                End Sub)
     End Sub

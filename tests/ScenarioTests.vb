@@ -78,6 +78,18 @@ Public Class ScenarioTests
                            Assert.Equal("PAR scenario sended succesfull!", form.RTB1.Text)
                        End If
                    Next
+
+                   ' An empty box sends no value; Button53 still writes 948. (Button27's Byte counter
+                   ' can't count to -1.)
+                   form.RichTextBox1.Text = ""
+                   App.Click(form.Button53)
+                   App.Click(form.Button44)
+                   Assert.Equal({"7", "0"}, {lamp.Memory()("32"), lamp.Memory()("948")})
+
+                   ' The third set takes more than 256 values.
+                   form.RichTextBox1.Text = String.Join(",", Enumerable.Range(1, 257)) & ","
+                   App.Click(form.Button44)
+                   Assert.Equal({"1", "256", "257"}, {lamp.Memory()("32"), lamp.Memory()("542"), lamp.Memory()("544")})
                    lamp.SetMemory("948=0")
                    App.Close(form)
                End Sub)
@@ -106,6 +118,15 @@ Public Class ScenarioTests
                    Assert.True(form.DateTimePicker1.Enabled)
                    Assert.True(App.Find(Of NumericUpDown)(form, "NumericUpDown5").Enabled)
                    Assert.Equal("BALI Program Properly unmounted!", form.RTB1.Text)
+
+                   ' With an empty box, mount and unmount write their settings and no value.
+                   form.RichTextBox2.Text = ""
+                   App.Click(form.Button24)
+                   Assert.Equal({"1224", "1", "21"}, {lamp.Memory()("6"), lamp.Memory()("948"), lamp.Memory()("32")})
+                   Assert.Equal("BALI Program properly mounted!", form.RTB1.Text)
+                   form.RichTextBox3.Text = ""
+                   App.Click(form.Button34)
+                   Assert.Equal({"1080", "0", "21"}, {lamp.Memory()("6"), lamp.Memory()("948"), lamp.Memory()("32")})
                    App.Close(form)
                End Sub)
     End Sub

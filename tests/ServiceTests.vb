@@ -95,27 +95,38 @@ Public Class ServiceTests
                    Assert.True(form.IsDisposed)
                    Assert.Contains("Comportname=" & lamp.Port, IO.File.ReadAllText(App.IniPath))
                End Sub)
-        Dim saved As String() = Nothing
-        Ui.Run(Sub()
-                   Using box As New RichTextBox With {.Rtf = IO.File.ReadAllText(file)}
-                       saved = box.Text.TrimEnd().Split(","c)
-                   End Using
-               End Sub)
+        Dim saved As String() = BackupValues(file)
         Assert.Equal(513, saved.Length)
         Assert.Equal({"1", "450", "0"}, saved.Take(3))
         Assert.Equal({"77", ""}, saved.Skip(511))
 
-        lamp.SetMemory("4=1", "1022=5")
+        ' Restore writes all 512 values; a backup taken after it in the same session holds only
+        ' the lamp's memory.
+        lamp.SetMemory("4=1", "1022=5", "1024=6")
+        Dim again As String = Path.Combine(lamp.Folder, "again.mbf")
         Ui.Run(Sub()
                    Dim form = App.Start()
                    App.Connect(form, lamp)
                    App.Expect("Open backup file", Sub(d) App.ChooseFile(d, file))
                    App.Click(form.Button78)
                    Assert.Equal("Lamp configuration successfully restored!", form.RTB1.Text)
-                   App.Close(form)
+                   App.Expect("Save backup file ", Sub(d) App.ChooseFile(d, again))
+                   App.Click(form.Button65)
                End Sub)
         Assert.Equal({"450", "0", "77"}, {lamp.Memory()("4"), lamp.Memory()("1022"), lamp.Memory()("1024")})
+        Assert.Equal(saved, BackupValues(again))
     End Sub
+
+    ' The values a backup file holds, as Restore reads them.
+    Private Shared Function BackupValues(file As String) As String()
+        Dim values As String() = Nothing
+        Ui.Run(Sub()
+                   Using box As New RichTextBox With {.Rtf = IO.File.ReadAllText(file)}
+                       values = box.Text.TrimEnd().Split(","c)
+                   End Using
+               End Sub)
+        Return values
+    End Function
 
     <Fact>
     Sub Lamp_wear_dates_are_written_and_read()

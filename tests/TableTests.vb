@@ -67,11 +67,14 @@ Public Class TableTests
                    Assert.Equal({"004", "005", "006", "004"}, {level(4), level(5), level(6), level(39)})
                    Assert.Equal({"06", "07", "40"}, {5, 6, 39}.Select(Function(r) Left(CStr(form.ListBox1.Items(r)), 2)))
 
-                   ' Add after writes a row one minute after the selected row's end over the next one.
-                   form.ListBox1.Items(9) = "10   06:00   06:30   050   100   100   100   100   100   100   100   100"
-                   form.ListBox1.SelectedIndex = 9
-                   App.Click(form.Button66)
-                   Assert.Equal("11   06:31   06:31   050   100   100   100   100   100   100   100   100", form.ListBox1.Items(10))
+                   ' Add after writes a row one minute after the selected row's end over the next one;
+                   ' the minute carries into the hour, and past midnight.
+                   For Each times In {({"10:59", "11:00"}), ({"23:59", "00:00"})}
+                       form.ListBox1.Items(9) = "10   06:00   " & times(0) & "   050   100   100   100   100   100   100   100   100"
+                       form.ListBox1.SelectedIndex = 9
+                       App.Click(form.Button66)
+                       Assert.Equal("11   " & times(1) & "   " & times(1) & "   050   100   100   100   100   100   100   100   100", form.ListBox1.Items(10))
+                   Next
 
                    form.ListBox1.SelectedIndex = -1
                    Dim before = Rows(form)

@@ -36,12 +36,25 @@ Namespace VIBlend.WinForms.Controls
         Public Property VIBlendTheme As VIBlend.Utilities.VIBLEND_THEME
     End Class
 
+    ''' <summary>
+    ''' A ProgressBar that takes a Maximum below its Minimum without throwing, as the program
+    ''' expects when it sets Maximum to the count of an empty list less one (-1).
+    ''' </summary>
     Public Class vProgressBar
         Inherits ProgressBar
+
+        Public Shadows Property Maximum As Integer
+            Get
+                Return MyBase.Maximum
+            End Get
+            Set(value As Integer)
+                MyBase.Maximum = Math.Max(value, 0)
+            End Set
+        End Property
     End Class
 
     Public Class vCircularProgressBar
-        Inherits ProgressBar
+        Inherits vProgressBar
     End Class
 
     Public Class vComboBox
