@@ -280,14 +280,14 @@ Partial Public Class Form1
 
         If Not CheckBox9.Checked Then
 
-            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
+            clear_windows()
 
         End If
 
         If CheckBox9.Checked Then
 
 
-            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
+            clear_windows()
 
 
             convert_time_int(DateTimePicker8.Text)

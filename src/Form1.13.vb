@@ -118,7 +118,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub DateTimePicker8_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker8.ValueChanged
         If CheckBox9.Checked = True Then
-            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
+            clear_windows()
             ' convert_time_int reports through the shared int_time field, so each result must be
             ' read right after its own call. Keep every call paired with the read that follows it.
             convert_time_int(DateTimePicker8.Text)
@@ -199,7 +199,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub DateTimePicker9_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker9.ValueChanged
         If CheckBox9.Checked = True Then
-            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
+            clear_windows()
             convert_time_int(DateTimePicker8.Text)
             Dim ts1 As Integer = int_time
             convert_time_int(DateTimePicker9.Text)

@@ -120,12 +120,17 @@ Partial Public Class Form1
         Button2.Update()
     End Sub
 
+    ' Clears the four timer windows' series before they are redrawn.
+    Private Sub clear_windows()
+        For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
+    End Sub
+
     Private Sub DateTimePicker20_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker20.ValueChanged
         ' The six picker handlers below are identical, so any change to the drawing must be made
         ' in all six. Nothing is redrawn while CheckBox9 is unchecked.
         If CheckBox9.Checked = True Then
 
-            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
+            clear_windows()
 
             ' convert_time_int leaves its result in the shared int_time, so each value is copied
             ' right after its own call before the next call overwrites it. Pairs are
@@ -222,7 +227,7 @@ Partial Public Class Form1
     Private Sub DateTimePicker19_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker19.ValueChanged
         If CheckBox9.Checked = True Then
 
-            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
+            clear_windows()
 
             convert_time_int(DateTimePicker8.Text)
             Dim x1 As Integer = int_time
@@ -305,7 +310,7 @@ Partial Public Class Form1
     Private Sub DateTimePicker22_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker22.ValueChanged
         If CheckBox9.Checked = True Then
 
-            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
+            clear_windows()
 
             convert_time_int(DateTimePicker8.Text)
             Dim x1 As Integer = int_time
@@ -388,7 +393,7 @@ Partial Public Class Form1
     Private Sub DateTimePicker21_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker21.ValueChanged
         If CheckBox9.Checked = True Then
 
-            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
+            clear_windows()
 
             convert_time_int(DateTimePicker8.Text)
             Dim x1 As Integer = int_time
@@ -471,7 +476,7 @@ Partial Public Class Form1
     Private Sub DateTimePicker24_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker24.ValueChanged
         If CheckBox9.Checked = True Then
 
-            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
+            clear_windows()
 
             convert_time_int(DateTimePicker8.Text)
             Dim x1 As Integer = int_time
@@ -554,7 +559,7 @@ Partial Public Class Form1
     Private Sub DateTimePicker23_ValueChanged(sender As Object, e As EventArgs) Handles DateTimePicker23.ValueChanged
         If CheckBox9.Checked = True Then
 
-            For Each window In {"T5", "T5_2", "T5_3", "T5_4"} : Chart1.Series(window).Points.Clear() : Next
+            clear_windows()
 
             convert_time_int(DateTimePicker8.Text)
             Dim x1 As Integer = int_time
