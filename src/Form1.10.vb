@@ -58,10 +58,9 @@ Partial Public Class Form1
 
         Try
 
-            ' AppendText adds to an existing file rather than replacing it. A cancelled dialog
-            ' leaves FileName empty, AppendText throws, the Catch absorbs it and nothing is
-            ' written.
-            myStream = IO.File.AppendText(saveFileDialog1.FileName)
+            ' CreateText replaces an existing file. A cancelled dialog leaves FileName empty,
+            ' CreateText throws and nothing is written; any other failure is shown.
+            myStream = IO.File.CreateText(saveFileDialog1.FileName)
             ' The file holds RTF markup, which Button54 reads back through the Rtf property;
             ' Button53 then splits the plain Text on commas.
             myStream.Write(RichTextBox1.Rtf)
@@ -70,6 +69,7 @@ Partial Public Class Form1
             myStream.Close()
 
         Catch ex As Exception
+            If saveFileDialog1.FileName <> "" Then MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -133,9 +133,7 @@ Partial Public Class Form1
 
     Private Sub Button41_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         write("#203" + Chr(13))
-        ' This spins on the UI thread with no timeout until rx equals "Resetting..." exactly.
-        Do
-        Loop Until rx = "Resetting..."
+        If rx <> "Resetting..." Then RTB1.Text = RTB1.Text + "Lamp did not reset." + Chr(13)
 
 
     End Sub
@@ -362,15 +360,15 @@ Partial Public Class Form1
 
     Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox3.CheckedChanged
         If CheckBox3.Enabled = True Then
-            ' Any change of the box, ticking or unticking, sends 970 = 1.
-            write("#2" + Chr(13) + CStr(970) + Chr(13) + CStr(1) + Chr(13))
+            ' Ticking the box sends 970 = 1, unticking it 970 = 0.
+            write("#2" + Chr(13) + CStr(970) + Chr(13) + CStr(If(CheckBox3.Checked, 1, 0)) + Chr(13))
         End If
     End Sub
 
     Private Sub Button99_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button99.Click
         write("#2" + Chr(13) + CStr(970) + Chr(13) + CStr(0) + Chr(13))
-        ' Setting Checked raises CheckedChanged, which sends 970 = 1 while the box is enabled,
-        ' after the 0 just sent.
+        ' Setting Checked raises CheckedChanged, which sends 970 = 0 again while the box is
+        ' enabled and was ticked.
         CheckBox3.Checked = False
     End Sub
 
@@ -397,9 +395,7 @@ Partial Public Class Form1
         statustx()
 
         write("#215" + Chr(13))
-        ' Same wait as above: no timeout, it returns only once rx reads "Resetting..." exactly.
-        Do
-        Loop Until rx = "Resetting..."
+        If rx <> "Resetting..." Then RTB1.Text = RTB1.Text + "Lamp did not reset." + Chr(13)
     End Sub
 
     Private Sub Button54_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button54.Click
@@ -418,8 +414,8 @@ Partial Public Class Form1
 
         Try
 
-            ' A cancelled dialog leaves FileName empty and loading fails into the Catch, but the
-            ' checkbox and status lines below still run.
+            ' A cancelled dialog leaves FileName empty and loading fails into the Catch, which
+            ' ends here without the checkbox and status lines below.
             myStream = openFileDialog1.OpenFile()
 
             reader = File.OpenText(openFileDialog1.FileName)
@@ -428,7 +424,11 @@ Partial Public Class Form1
             myStream.Close()
 
         Catch Ex As Exception
-
+            If openFileDialog1.FileName <> "" Then MsgBox(Ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            If myStream IsNot Nothing Then myStream.Close()
         End Try
 
         RichTextBox1.Update()
@@ -551,16 +551,16 @@ Partial Public Class Form1
 
             Try
 
-                myStream = IO.File.AppendText(saveFileDialog1.FileName)
+                myStream = IO.File.CreateText(saveFileDialog1.FileName)
                 myStream.Write(RichTextBox1.Rtf)
 
                 myStream.Flush()
                 myStream.Close()
 
+                RTB1.Text = (RTB1.Text + "PAR scenario exported to file.." + Chr(13) + " Restart app before opening file.." + Chr(13))
             Catch ex As Exception
+                If saveFileDialog1.FileName <> "" Then MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
-
-            RTB1.Text = (RTB1.Text + "PAR scenario exported to file.." + Chr(13) + " Restart app before opening file.." + Chr(13))
 
             VCheckBox7.Checked = False
             VCheckBox7.Update()
@@ -706,7 +706,7 @@ Partial Public Class Form1
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
 
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
         End If
 
     End Sub

@@ -260,7 +260,7 @@ Partial Public Class Form1
 
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
 
 
         End If
@@ -378,7 +378,7 @@ Partial Public Class Form1
 
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
 
 
         End If

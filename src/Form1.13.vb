@@ -189,7 +189,7 @@ Partial Public Class Form1
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Enabled = True
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
         End If
     End Sub
 
@@ -265,7 +265,7 @@ Partial Public Class Form1
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Enabled = True
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
         End If
     End Sub
 
@@ -325,18 +325,20 @@ Partial Public Class Form1
         flsv.ShowDialog(Me)
         Try
             Dim ioSW As StreamWriter
-            ' AppendText adds to an existing file instead of replacing it. Any failure, including
-            ' a cancelled dialog with an empty FileName, is swallowed here.
-            ioSW = File.AppendText(flsv.FileName)
+            ' CreateText replaces an existing file. A cancelled dialog, with an empty FileName, or
+            ' a file that can't be written keeps the form open; that failure is shown.
+            ioSW = File.CreateText(flsv.FileName)
             ' The file holds RTF markup, not plain text. Restore loads it back through Rtf and
             ' splits the plain Text on commas, so both sides must keep this format.
             ioSW.Write(RichTextBox5.Rtf)
             ioSW.Flush()
+            ioSW.Close()
         Catch ex As Exception
+            If flsv.FileName <> "" Then MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
         End Try
 
-        ' The form closes after export whether or not the file was written, as the message above
-        ' tells the user.
+        ' The form closes once the file is written, as the message above tells the user.
         Me.Close()
 
     End Sub
@@ -354,12 +356,17 @@ Partial Public Class Form1
         Open.Title = "Open backup file"
         Open.ShowDialog(Me)
         'when the user selects file from file dialog the code will check if the file exist and try to open it
+        Dim ioSW As StreamReader
         Try
-            Open.OpenFile()
-            Dim ioSW As StreamReader
+            Open.OpenFile().Close()
             ioSW = File.OpenText(Open.FileName)
             RichTextBox5.Rtf = ioSW.ReadToEnd
         Catch ex As Exception
+            ' A cancelled dialog or a file that can't be read restores nothing.
+            If Open.FileName <> "" Then MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        Finally
+            If ioSW IsNot Nothing Then ioSW.Close()
         End Try
         RichTextBox5.Update()
 
@@ -382,8 +389,8 @@ Partial Public Class Form1
         VProgressBar1.Maximum = 511
         VProgressBar1.Minimum = 0
 
-        'MAIN LOOP
-        For x As Long = 0 To 511
+        'MAIN LOOP, over the 512 entries a backup holds or the fewer that the file has
+        For x As Long = 0 To Math.Min(511, result.Length - 1)
             VProgressBar1.Value = x
             VProgressBar1.Update()
             strText = result(x)
@@ -418,9 +425,10 @@ Partial Public Class Form1
             read_item()
             Dim ss As String
             Dim x As Integer, t As Integer, h As String, b As Integer, c As String
-            ' Rows from index selected to 38 are copied one place down and renumbered to their new
-            ' index plus one. The last copy writes index 39, so the list must hold 40 rows.
-            For x = 38 To selected Step -1
+            ' Rows from the selected one (index selected - 1) to 38 are copied one place down and
+            ' renumbered to their new index plus one. The last copy writes index 39, so the list
+            ' must hold 40 rows.
+            For x = 38 To selected - 1 Step -1
                 h = ListBox1.Items(x)
                 ss = Mid(h, 3, 71)
                 c = Format(x + 2, "00") & ss
@@ -458,9 +466,9 @@ Partial Public Class Form1
             read_item()
             Dim ss As String, c As String, b As Integer, h As String, cc As String
             Dim x As Integer
-            ' Each row from index selected+1 to 39 moves up one place and is renumbered. Mid(h, 3,
-            ' 71) keeps everything after the 2-digit number.
-            For x = selected To 38
+            ' Each row after the selected one (index selected - 1) moves up one place over it and
+            ' is renumbered. Mid(h, 3, 71) keeps everything after the 2-digit number.
+            For x = selected - 1 To 38
                 h = ListBox1.Items(x + 1)
                 ss = Mid(h, 3, 71)
                 c = Format(x + 1, "00") & ss

@@ -132,12 +132,12 @@ Partial Public Class Form1
         ProgressBar1.Maximum = 45 * 60
         ProgressBar1.Minimum = 0
 
-        ' Only the upper bound is clamped. A negative product, from a date after today or an end
-        ' below the start, reaches ProgressBar.Value, which throws ArgumentOutOfRangeException.
+        ' The bars run from 0 to 45 hours: a negative product, from a date after today or an end
+        ' below the start, shows as 0.
         If prog_min1 > ProgressBar1.Maximum Then
             ProgressBar1.Value = 45 * 60
         Else
-            ProgressBar1.Value = prog_min1
+            ProgressBar1.Value = Math.Max(prog_min1, 0)
         End If
 
         ProgressBar2.Maximum = 45 * 60
@@ -146,7 +146,7 @@ Partial Public Class Form1
         If prog_min2 > ProgressBar2.Maximum Then
             ProgressBar2.Value = 45 * 60
         Else
-            ProgressBar2.Value = prog_min2
+            ProgressBar2.Value = Math.Max(prog_min2, 0)
         End If
 
         ProgressBar3.Maximum = 45 * 60
@@ -154,7 +154,7 @@ Partial Public Class Form1
         If prog_min3 > ProgressBar3.Maximum Then
             ProgressBar3.Value = 45 * 60
         Else
-            ProgressBar3.Value = prog_min3
+            ProgressBar3.Value = Math.Max(prog_min3, 0)
         End If
 
         ProgressBar4.Maximum = 45 * 60
@@ -162,7 +162,7 @@ Partial Public Class Form1
         If prog_min4 > ProgressBar4.Maximum Then
             ProgressBar4.Value = 45 * 60
         Else
-            ProgressBar4.Value = prog_min4
+            ProgressBar4.Value = Math.Max(prog_min4, 0)
         End If
 
         ProgressBar1.Refresh()
@@ -339,7 +339,7 @@ Partial Public Class Form1
         If prog_min1 > ProgressBar1.Maximum Then
             ProgressBar1.Value = 45 * 60
         Else
-            ProgressBar1.Value = prog_min1
+            ProgressBar1.Value = Math.Max(prog_min1, 0)
         End If
 
         ProgressBar2.Maximum = 45 * 60
@@ -348,7 +348,7 @@ Partial Public Class Form1
         If prog_min2 > ProgressBar2.Maximum Then
             ProgressBar2.Value = 45 * 60
         Else
-            ProgressBar2.Value = prog_min2
+            ProgressBar2.Value = Math.Max(prog_min2, 0)
         End If
 
         ProgressBar3.Maximum = 45 * 60
@@ -357,7 +357,7 @@ Partial Public Class Form1
         If prog_min3 > ProgressBar3.Maximum Then
             ProgressBar3.Value = 45 * 60
         Else
-            ProgressBar3.Value = prog_min3
+            ProgressBar3.Value = Math.Max(prog_min3, 0)
         End If
 
         ProgressBar4.Maximum = 45 * 60
@@ -366,7 +366,7 @@ Partial Public Class Form1
         If prog_min4 > ProgressBar4.Maximum Then
             ProgressBar4.Value = 45 * 60
         Else
-            ProgressBar4.Value = prog_min4
+            ProgressBar4.Value = Math.Max(prog_min4, 0)
         End If
 
         ProgressBar1.Refresh()
@@ -662,6 +662,7 @@ Partial Public Class Form1
             Dim returned_string As String = System.Text.Encoding.ASCII.GetString(bufer1)
             RTB1.Text = "Host returned: " + returned_string
             RTB1.Update()
+            tcpClient.Close()
         Else
             If Not stream_dev.CanRead Then
                 RTB1.Text = "cannot not write data to this stream"
@@ -685,6 +686,7 @@ Partial Public Class Form1
 
         Dim tcpClient As New System.Net.Sockets.TcpClient
         tcpClient.Connect(lamp_ip, 2000)
+        tcpClient.Close()
 
     End Sub
 

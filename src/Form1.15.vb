@@ -66,10 +66,14 @@ Partial Public Class Form1
         Label316.Text = diff
 
         Dim delta_t As Integer = Label301.Text - Label300.Text
-        ' diff must not be 0: 86400 / 0 is a Double infinity, which can never be stored in the
-        ' Integer puffer4. Example: puffer3 35940 and reg_1748 21540 give diff 14400 and perHour
-        ' 6. perHour is a String, so the quotient goes through text in the current culture before
-        ' the multiply, and a non-integral quotient keeps its fraction.
+        ' With no time between the two, there is nothing to measure yet.
+        If diff = 0 Then
+            Me.RTB1.Text = "Read settings again. Check procedure started!"
+            Exit Sub
+        End If
+        ' Example: puffer3 35940 and reg_1748 21540 give diff 14400 and perHour 6. perHour is a
+        ' String, so the quotient goes through text in the current culture before the multiply,
+        ' and a non-integral quotient keeps its fraction.
         Dim perHour As String = 86400 / diff
         ' The Double product is rounded into the Integer, e.g. 60 * 6 = 360. A negative diff makes
         ' this negative as well.
@@ -219,7 +223,7 @@ Partial Public Class Form1
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
 
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
 
         End If
     End Sub
@@ -302,7 +306,7 @@ Partial Public Class Form1
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
 
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
 
         End If
     End Sub
@@ -385,7 +389,7 @@ Partial Public Class Form1
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
 
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
 
         End If
     End Sub
@@ -468,7 +472,7 @@ Partial Public Class Form1
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
 
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
 
         End If
     End Sub
@@ -551,7 +555,7 @@ Partial Public Class Form1
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
 
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
 
         End If
     End Sub
@@ -634,7 +638,7 @@ Partial Public Class Form1
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
 
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
 
         End If
     End Sub

@@ -84,10 +84,9 @@ Partial Public Class Form1
             Dim d2 As Date = DateTimePicker5.Value
             diff = dz - d2
             moon = diff.Days
-            ' Mod 29 gives 0..28, or a negative day for a picker date in the future. Day 0 and
-            ' negative days match no Case, leave the image as it was, and leave Label53 showing the
-            ' day count. Example: 45 days gives 16.
-            moon = moon Mod 29
+            ' The phase day runs 1..29: 45 days gives 16, today and 29 days back give 29, and a
+            ' picker date one day in the future gives 28.
+            moon = (moon Mod 29 + 28) Mod 29 + 1
             Label52.Text = DateTimePicker5.Value : Label52.Update()
             ' Label53 first shows the raw day count. One of the phase blocks below overwrites it.
             Label53.Text = diff.Days
@@ -243,7 +242,7 @@ Partial Public Class Form1
 
 ' Errors from connect(), such as a busy or missing port, end up here.
 err_jmp:
-        RTB1.Text = RTB1.Text + "Please check manufacturer website for latest firmware and download if available. "
+        RTB1.Text = RTB1.Text + Err.Description + Chr(13) + "Please check manufacturer website for latest firmware and download if available. "
         RTB1.Refresh()
     End Sub
 
@@ -289,16 +288,18 @@ err_jmp:
         On Error GoTo err_jmp
         Dim bytesToSend() As Byte = System.Text.Encoding.ASCII.GetBytes(str_write)
         pause(2)
+        ' rx is emptied before the send, so a failed send leaves no earlier reply in it.
+        rx = ""
         SerialPort1.Write(bytesToSend, 0, bytesToSend.Length)
         Dim rxbuf(4000) As Byte ' reception sizing
-        rx = ""
         Refresh()
         ' Replies end with byte 26. Each Read overwrites rxbuf(0), so the loop stops right after
         ' that byte is appended. rxbuf starts at zero, so at least one byte is always read.
         While (rxbuf(0) <> 26)
-            ' This spins until a byte arrives. ReadTimeout only applies to Read, so this wait has
-            ' no limit of its own.
-            While (SerialPort1.BytesToRead <= 0)
+            ' This spins until a byte arrives, for ReadTimeout at most; Read then waits that long
+            ' again and fails into err_jmp if the lamp stays silent.
+            Dim waited As Date = Now
+            While (SerialPort1.BytesToRead <= 0) And (Now - waited).TotalMilliseconds < SerialPort1.ReadTimeout
             End While
             SerialPort1.Read(rxbuf, 0, 1)
             rx = rx + System.Text.Encoding.ASCII.GetString(rxbuf, 0, 1)

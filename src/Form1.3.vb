@@ -119,9 +119,8 @@ Partial Public Class Form1
             RTB1.Text = RTB1.Text & "Sending RESET request to communication port... " & SerialPort1.PortName & vbCr
             RTB1.Refresh()
             write("#100" & vbCr)
-            ' Blocks until rx equals exactly "Resetting...", the reply expected to #100.
-            Do
-            Loop While rx <> "Resetting..."
+            ' Goes on only if rx equals exactly "Resetting...", the reply expected to #100.
+            If rx <> "Resetting..." Then RTB1.Text = RTB1.Text & "Lamp did not reset." & vbCr : Exit Sub
             RTB1.Text = RTB1.Text & "Lamp resetted, firmware update in progress... Used file - " & str_filename & "  Please wait..." & vbCr
             RTB1.Refresh()
         Else
@@ -130,11 +129,12 @@ Partial Public Class Form1
             connect()
         End If
 
-        ' Handshake: "{" is resent until the lamp sends anything, then incoming bytes are dropped
-        ' until a 21 (NAK) arrives; the 1 (SOH) below opens block 1.
+        ' Handshake: "{" is resent until the lamp sends anything, for ReadTimeout at most, then
+        ' incoming bytes are dropped until a 21 (NAK) arrives; the 1 (SOH) below opens block 1.
+        Dim waited As Date = Now
         Do
             SerialPort1.Write("{")
-        Loop Until SerialPort1.BytesToRead > 0
+        Loop Until SerialPort1.BytesToRead > 0 Or (Now - waited).TotalMilliseconds > SerialPort1.ReadTimeout
 
         Do
         Loop Until SerialPort1.ReadByte = 21
@@ -150,7 +150,8 @@ Partial Public Class Form1
         ' later pass first advances idx and B.
         Do
             If control = 1 Then
-                idx = idx + 1
+                ' Block numbers go out as one byte, so block 256 is numbered 0 again.
+                idx = (idx + 1) Mod 256
                 B = B + 1
             End If
 
@@ -225,8 +226,10 @@ Partial Public Class Form1
 
             dut = 0
 
+            ' The reply is awaited for ReadTimeout at most; ReadByte then fails if none came.
+            waited = Now
             Do
-            Loop Until SerialPort1.BytesToRead > 0
+            Loop Until SerialPort1.BytesToRead > 0 Or (Now - waited).TotalMilliseconds > SerialPort1.ReadTimeout
 
             calc = SerialPort1.ReadByte()
 

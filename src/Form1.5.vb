@@ -60,7 +60,8 @@ Partial Public Class Form1
         Dim part2 As DateTime = DateTimePicker5.Value
         Dim t As TimeSpan = part1 - part2
         Dim tdy As Integer = t.Days
-        tdy = tdy Mod 29
+        ' The phase day runs 1..29: today and 29 days back give 29.
+        tdy = (tdy Mod 29 + 28) Mod 29 + 1
 
 
         Label52.Text = DateTimePicker5.Value
@@ -325,7 +326,7 @@ Partial Public Class Form1
         write("#2" & Chr(&HD) & 1200 & Chr(&HD) & 0 & Chr(&HD))  ' clock shift = 0
         write("#2" & Chr(&HD) & 944 & Chr(&HD) & 1 & Chr(&HD))  ' = 1, freq * 100
         write("#2" & Chr(&HD) & 990 & Chr(&HD) & 0 & Chr(&HD))  ' light on after 1000/65534             = 0
-        write("#2" & Chr(&HD) & 994 & Chr(&HD) & 0 & Chr(&HD))   ' light off
+        write("#2" & Chr(&HD) & 992 & Chr(&HD) & 0 & Chr(&HD))   ' light off
         write("#2" & Chr(&HD) & 994 & Chr(&HD) & 0 & Chr(&HD))   ' light on after 1000/65534             = 0
         write("#2" & Chr(&HD) & 996 & Chr(&HD) & 0 & Chr(&HD))   ' light off
         write("#2" & Chr(&HD) & 998 & Chr(&HD) & 0 & Chr(&HD))   ' light off
@@ -473,9 +474,7 @@ Partial Public Class Form1
         RTB1.Text = "Manual Override light test"
         statustx()
         write("#202" & Chr(&HD))
-        Do While rx <> "Resetting..."
-
-        Loop
+        If rx <> "Resetting..." Then RTB1.Text = RTB1.Text & "Lamp did not reset." & Chr(&HD)
     End Sub
 
     Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
@@ -525,7 +524,7 @@ Partial Public Class Form1
             ' (12 hours).
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
         End If
     End Sub
 
@@ -569,7 +568,7 @@ Partial Public Class Form1
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Enabled = True
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 720
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
         End If
     End Sub
 

@@ -59,14 +59,16 @@ Partial Public Class Form1
         my_dialog.Title = "Save PAR scenario "
         my_dialog.ShowDialog(Me)
         Try
-            ' Cancelling the dialog makes this call fail; the empty Catch swallows that and
-            ' nothing is saved.
-            fs = IO.File.AppendText(my_dialog.FileName)
+            ' Cancelling the dialog makes this call fail and nothing is saved; any other failure
+            ' is shown. An existing file is replaced.
+            fs = IO.File.CreateText(my_dialog.FileName)
             ' The file holds RichTextBox1 as RTF, not plain comma text; Button20 reads it back
             ' through the Rtf property, so both sides must keep the same format.
             fs.Write(RichTextBox1.Rtf)
             fs.Flush()
+            fs.Close()
         Catch ex As Exception
+            If my_dialog.FileName <> "" Then MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Sub
@@ -85,12 +87,16 @@ Partial Public Class Form1
         my_dialog.Title = "Open PAR scenario file"
         my_dialog.ShowDialog(Me)
         Try
-            my_dialog.OpenFile()
+            my_dialog.OpenFile().Close()
             fs = IO.File.OpenText(my_dialog.FileName)
-            ' A file that is not RTF makes this setter throw; the box then stays empty from the
-            ' Clear above, and VCheckBox3 is still checked below.
+            ' A file that is not RTF may make this setter throw; the box then stays empty from the
+            ' Clear above, and VCheckBox3 is left as it was.
             RichTextBox1.Rtf = fs.ReadToEnd()
         Catch ex As Exception
+            If my_dialog.FileName <> "" Then MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        Finally
+            If fs IsNot Nothing Then fs.Close()
         End Try
         RichTextBox1.Update()
         VCheckBox3.Checked = True
@@ -155,7 +161,7 @@ Partial Public Class Form1
 
         ' Entry i is written to lamp address 32 + 2*i, so entry 0 goes to 32 and entry 160 to 352,
         ' the same range Button19 reads; entries must stay in file order.
-        For i As Byte = 0 To arrResult.Length - 1
+        For i As Integer = 0 To arrResult.Length - 1
             VProgressBar1.Value = i
             VProgressBar1.Update()
 
@@ -323,7 +329,7 @@ Partial Public Class Form1
             Chart1.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 3 * 60
             Chart1.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 12 * 60
 
-            Chart1.ChartAreas("ChartArea1").AxisX.Name = " Day"
+            Chart1.ChartAreas("ChartArea1").AxisX.Title = " Day"
 
 
         End If

@@ -356,16 +356,19 @@ Partial Public Class Form1
         OpenFileDialog1.ShowDialog(Me)
 
         Try
-            OpenFileDialog1.OpenFile()
+            OpenFileDialog1.OpenFile().Close()
             texts = File.OpenText(OpenFileDialog1.FileName)
             ' Rtf expects RTF markup. A file in another format, or a cancelled dialog with no file
             ' name, raises an exception that is caught here, and the box stays cleared from above.
             RichTextBox1.Rtf = texts.ReadToEnd
         Catch ex As Exception
-
+            If OpenFileDialog1.FileName <> "" Then MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        Finally
+            If texts IsNot Nothing Then texts.Close()
         End Try
         RichTextBox1.Update()
-        ' The check box is set after every attempt, whether or not the file loaded.
+        ' The check box is set once the file has loaded.
         VCheckBox3.Checked = True
         VCheckBox3.Update()
     End Sub

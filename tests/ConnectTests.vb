@@ -44,11 +44,11 @@ Public Class ConnectTests
                        Assert.False(button.Enabled, button.Name)
                    Next
 
-                   ' A moon date more than 255 days back still gives its phase and the settings.
+                   ' A moon date 300 days ahead still gives its phase and the settings.
                    lamp.SetMemory("4=480")
-                   form.DateTimePicker5.Value = Today.AddDays(-300)
+                   form.DateTimePicker5.Value = Today.AddDays(300)
                    App.Click(form.Button2)
-                   Assert.Equal({"10", "1st quarter"}, {form.Label55.Text, form.Label53.Text})
+                   Assert.Equal({"19", "3rd quarter"}, {form.Label55.Text, form.Label53.Text})
                    Assert.Equal("08:00", form.DateTimePicker1.Text)
                    App.Close(form)
                End Sub)
@@ -102,9 +102,17 @@ Public Class ConnectTests
                    Assert.True(form.SerialPort1.IsOpen)
                    Assert.Equal("12", form.rx)
                    Assert.EndsWith("Emergency connect the lamp has been completed successfully" & vbCr, form.RTB1.Text)
+                   Assert.Contains("serial <- #88", lamp.Log())
+
+                   ' A lamp that stays silent fails the next request after the read timeout.
+                   lamp.Pause(True)
+                   App.Expect("Connection attempt error.", Sub(d) App.Press(d, "OK"))
+                   App.Click(form.Button64)
+                   lamp.Pause(False)
+                   Assert.False(form.SerialPort1.IsOpen)
+                   Assert.Equal("", form.rx)
                    App.Close(form)
                End Sub)
-        Assert.Contains("serial <- #88", lamp.Log())
     End Sub
 
 End Class

@@ -147,6 +147,9 @@ Public Class DayTests
                    Assert.Equal({CStr((day - New Date(2000, 1, 1)).Days + 1), "35", "1", "0", "1"}, {memory("12"), memory("16"), memory("14"), memory("932"), memory("1034")})
                    Assert.Equal({"1", "Full moon"}, {form.Label55.Text, form.Label53.Text})
                    Assert.NotNull(form.PictureBox2.Image)
+                   form.DateTimePicker5.Value = Today
+                   App.Click(form.Button17)
+                   Assert.Equal({"29", "Full moon"}, {form.Label55.Text, form.Label53.Text})
 
                    lamp.SetMemory("12=8767", "16=33", "14=0", "932=1", "1034=0")
                    App.Click(form.Button4)
@@ -216,6 +219,12 @@ Public Class DayTests
                    Assert.Equal({"6", form.Label304.Text}, {lamp.Memory()("1040"), lamp.Memory()("1042")})
                    App.Click(form.Button88)
                    Assert.Equal({"0", "0"}, {lamp.Memory()("1040"), lamp.Memory()("1042")})
+
+                   ' A measurement that started at the stored time has nothing to measure yet.
+                   lamp.SetMemory("1748=50400")
+                   App.Click(form.Button85)
+                   Assert.Equal("Read settings again. Check procedure started!", form.RTB1.Text)
+                   form.RTB1.Clear()
 
                    ' A lamp clock behind the PC's starts the check again.
                    SetClock(form, New Date(2025, 3, 4, 13, 0, 0))

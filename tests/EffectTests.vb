@@ -122,6 +122,13 @@ Public Class EffectTests
                    Assert.Equal("Resetting...", form.rx)
                    Assert.Equal("Manual Override light test", form.RTB1.Text)
                    Assert.Contains("serial <- #202", lamp.Log())
+
+                   ' Without the lamp's answer the light test ends and says so.
+                   lamp.Stop()
+                   App.Expect("Connection attempt error.", Sub(d) App.Press(d, "OK"))
+                   App.Click(form.Button12)
+                   lamp.Start()
+                   Assert.EndsWith("Lamp did not reset." & vbCr, form.RTB1.Text)
                    App.Close(form)
                End Sub)
     End Sub

@@ -48,6 +48,7 @@ Public Module App
 
     Private ReadOnly answers As New List(Of KeyValuePair(Of String, Action(Of Form)))
     Private ReadOnly unexpected As New List(Of String)
+    Private ReadOnly answering As New List(Of Form)
     Private watcher As System.Windows.Forms.Timer
 
     ''' <summary>Shows Form1 as the program creates it (its default instance), after writing MIREREX.ini.</summary>
@@ -155,12 +156,17 @@ Public Module App
 
     Private Sub Answer(sender As Object, e As EventArgs)
         For Each dialog As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If Not dialog.Modal OrElse Not dialog.Visible Then Continue For
+            If Not dialog.Modal OrElse Not dialog.Visible OrElse answering.Contains(dialog) Then Continue For
             Dim index As Integer = answers.FindIndex(Function(a) dialog.Text = a.Key OrElse MessageText(dialog) = a.Key)
             If index >= 0 Then
                 Dim act As Action(Of Form) = answers(index).Value
                 answers.RemoveAt(index)
-                act(dialog)
+                ' Answered after this tick, so that a dialog the answer opens is answered too.
+                answering.Add(dialog)
+                dialog.BeginInvoke(New MethodInvoker(Sub()
+                                                         act(dialog)
+                                                         answering.Remove(dialog)
+                                                     End Sub))
             Else
                 unexpected.Add(dialog.Text & ": " & MessageText(dialog))
                 dialog.Close()
@@ -211,6 +217,11 @@ Public Class Lamp
         process.WaitForExit()
         process = Nothing
         SyncLock lines : lines.Clear() : End SyncLock
+    End Sub
+
+    ''' <summary>Stops the stand-in's process where it is, or lets it go on.</summary>
+    Public Sub Pause(paused As Boolean)
+        Process.Start("kill", If(paused, "-STOP ", "-CONT ") & process.Id).WaitForExit()
     End Sub
 
     ''' <summary>What the stand-in has logged: the commands it got and what it did.</summary>

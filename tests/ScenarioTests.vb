@@ -9,8 +9,10 @@ Public Class ScenarioTests
         lamp.SetMemory("948=0")
     End Sub
 
-    ' Reads with the button, saves in the dialog, and gives the values the box holds.
+    ' Reads with the button, saves in the dialog (replacing the file if it is there), and gives
+    ' the values the box holds.
     Private Function ReadAndSave(form As DrasaRex.Form1, button As Button, file As String) As String()
+        If IO.File.Exists(file) Then App.Expect("Save", Sub(d) App.Press(d, "OK"))
         App.Expect("Save PAR scenario ", Sub(d) App.ChooseFile(d, file))
         App.Click(button)
         Using box As New RichTextBox With {.Rtf = IO.File.ReadAllText(file)}
@@ -29,23 +31,26 @@ Public Class ScenarioTests
                    Assert.Equal(402, values.Length)
                    Assert.Equal({"5", "6", "0"}, values.Take(3))
                    Assert.Equal({"8", ""}, values.Skip(400))
-                   values = ReadAndSave(form, form.Button19, Path.Combine(lamp.Folder, "b.pss"))
+                   values = ReadAndSave(form, form.Button19, Path.Combine(lamp.Folder, "a.pss"))
                    Assert.Equal(162, values.Length)
                    Assert.Equal({"7", ""}, values.Skip(160))
-                   values = ReadAndSave(form, form.Button55, Path.Combine(lamp.Folder, "c.pss"))
+                   values = ReadAndSave(form, form.Button55, Path.Combine(lamp.Folder, "a.pss"))
                    Assert.Equal(431, values.Length)
                    Assert.Equal({"9", ""}, values.Skip(429))
                    Assert.False(form.VCheckBox7.Checked)
 
-                   ' With a program mounted Button55 reads nothing; a cancelled dialog saves nothing.
+                   ' With a program mounted Button55 reads nothing; a cancelled dialog saves nothing
+                   ' and exports nothing.
                    lamp.SetMemory("948=1")
                    form.RichTextBox1.Text = "1,"
                    App.Click(form.Button55)
                    Assert.Equal("1,", form.RichTextBox1.Text)
                    lamp.SetMemory("948=0")
+                   form.RTB1.Clear()
                    App.Expect("Save PAR scenario ", Sub(d) App.Press(d, "Cancel"))
-                   App.Click(form.Button19)
-                   Assert.Equal(3, Directory.GetFiles(lamp.Folder, "*.pss").Length)
+                   App.Click(form.Button55)
+                   Assert.Equal(1, Directory.GetFiles(lamp.Folder, "*.pss").Length)
+                   Assert.DoesNotContain("exported", form.RTB1.Text)
                    App.Close(form)
                End Sub)
     End Sub
@@ -79,10 +84,10 @@ Public Class ScenarioTests
                        End If
                    Next
 
-                   ' An empty box sends no value; Button53 still writes 948. (Button27's Byte counter
-                   ' can't count to -1.)
+                   ' An empty box sends no value; Button53 still writes 948.
                    form.RichTextBox1.Text = ""
                    App.Click(form.Button53)
+                   App.Click(form.Button27)
                    App.Click(form.Button44)
                    Assert.Equal({"7", "0"}, {lamp.Memory()("32"), lamp.Memory()("948")})
 
@@ -91,6 +96,14 @@ Public Class ScenarioTests
                    App.Click(form.Button44)
                    Assert.Equal({"1", "256", "257"}, {lamp.Memory()("32"), lamp.Memory()("542"), lamp.Memory()("544")})
                    lamp.SetMemory("948=0")
+
+                   ' A cancelled dialog loads nothing and marks nothing loaded.
+                   form.VCheckBox7.Checked = False
+                   form.RTB1.Clear()
+                   App.Expect("Open PAR scenario file", Sub(d) App.Press(d, "Cancel"))
+                   App.Click(form.Button54)
+                   Assert.False(form.VCheckBox7.Checked)
+                   Assert.Equal("", form.RTB1.Text)
                    App.Close(form)
                End Sub)
     End Sub

@@ -10,8 +10,9 @@ Public Class ServiceTests
 
     <Fact>
     Sub Reset_and_firmware_upload()
-        Dim image(999) As Byte
-        For i = 0 To 999
+        ' 33000 bytes take 258 blocks, so the block number passes 255.
+        Dim image(32999) As Byte
+        For i = 0 To 32999
             image(i) = CByte((i * 7) Mod 256)
         Next
         Dim file As String = Path.Combine(lamp.Folder, "image.bin")
@@ -35,10 +36,27 @@ Public Class ServiceTests
                End Sub)
         Dim upload = lamp.Log().SkipWhile(Function(l) l <> "serial <- #2 2 0").ToArray()
         Assert.Equal({"serial <- #2 2 0", "serial -> OK", "serial <- #100", "serial -> Resetting...", "upload {", "upload NAK", "upload SOH", "upload block 1 ACK"}, upload.Take(8))
-        Assert.Equal(Enumerable.Range(1, 8).Select(Function(n) "upload block " & n & " ACK"), upload.Where(Function(l) l.StartsWith("upload block")))
-        Assert.Equal({"upload EOT 1024 bytes", "serial <- #2 2 1", "serial -> OK"}, upload.Skip(upload.Length - 3))
+        Assert.Equal(Enumerable.Range(1, 258).Select(Function(n) "upload block " & (n Mod 256) & " ACK"), upload.Where(Function(l) l.StartsWith("upload block")))
+        Assert.Equal({"upload EOT 33024 bytes", "serial <- #2 2 1", "serial -> OK"}, upload.Skip(upload.Length - 3))
         Assert.Equal(image.Concat(Enumerable.Repeat(CByte(26), 24)), IO.File.ReadAllBytes(lamp.FirmwareFile))
         Assert.Equal("1", lamp.Memory()("2"))
+
+        ' A lamp that does not answer the reset gets no upload.
+        Try
+            Ui.Run(Sub()
+                       Dim form = App.Start()
+                       App.Connect(form, lamp)
+                       lamp.Pause(True)
+                       App.Expect("Open", Sub(d) App.ChooseFile(d, file))
+                       App.Expect("Connection attempt error.", Sub(d) App.Press(d, "OK"))
+                       App.Expect("Connection attempt error.", Sub(d) App.Press(d, "OK"))
+                       App.Click(form.Button25)
+                       Assert.EndsWith("Lamp did not reset." & vbCr, form.RTB1.Text)
+                       App.Close(form)
+                   End Sub)
+        Finally
+            lamp.Pause(False)
+        End Try
     End Sub
 
     <Fact>
@@ -100,16 +118,36 @@ Public Class ServiceTests
         Assert.Equal({"1", "450", "0"}, saved.Take(3))
         Assert.Equal({"77", ""}, saved.Skip(511))
 
-        ' Restore writes all 512 values; a backup taken after it in the same session holds only
-        ' the lamp's memory.
+        ' Restore writes all 512 values, or as many as a file holds; a backup taken after it in the
+        ' same session holds only the lamp's memory, and replaces the file it is saved over.
         lamp.SetMemory("4=1", "1022=5", "1024=6")
         Dim again As String = Path.Combine(lamp.Folder, "again.mbf")
+        Dim shortFile As String = Path.Combine(lamp.Folder, "short.mbf")
         Ui.Run(Sub()
+                   For Each pair In {({again, "9,9,"}), ({shortFile, "3,4,"})}
+                       Using box As New RichTextBox With {.Text = pair(1)}
+                           IO.File.WriteAllText(pair(0), box.Rtf)
+                       End Using
+                   Next
                    Dim form = App.Start()
                    App.Connect(form, lamp)
+
+                   ' Cancelled, restore writes nothing and backup keeps the window open.
+                   form.RTB1.Clear()
+                   App.Expect("Open backup file", Sub(d) App.Press(d, "Cancel"))
+                   App.Click(form.Button78)
+                   Assert.Equal("", form.RTB1.Text)
+                   App.Expect("Save backup file ", Sub(d) App.Press(d, "Cancel"))
+                   App.Click(form.Button65)
+                   Assert.False(form.IsDisposed)
+                   App.Expect("Open backup file", Sub(d) App.ChooseFile(d, shortFile))
+                   App.Click(form.Button78)
+                   Assert.Equal({"3", "4", "5"}, {lamp.Memory()("2"), lamp.Memory()("4"), lamp.Memory()("1022")})
+
                    App.Expect("Open backup file", Sub(d) App.ChooseFile(d, file))
                    App.Click(form.Button78)
                    Assert.Equal("Lamp configuration successfully restored!", form.RTB1.Text)
+                   App.Expect("Save", Sub(d) App.Press(d, "OK"))
                    App.Expect("Save backup file ", Sub(d) App.ChooseFile(d, again))
                    App.Click(form.Button65)
                End Sub)

@@ -55,17 +55,19 @@ Public Class TableTests
                    Next
                    Dim level = Function(row As Integer) Mid(CStr(form.ListBox1.Items(row)), 22, 3)
 
-                   ' Insert copies rows from the one after the selection one place down.
+                   ' Insert moves the selected row and those after it one place down and writes the
+                   ' edited row in its place.
                    form.ListBox1.SelectedIndex = 4
+                   Dim edited = level(4)
                    App.Click(form.Button67)
-                   Assert.Equal({"004", "005", "005", "006", "038"}, {level(4), level(5), level(6), level(7), level(39)})
+                   Assert.Equal({"003", edited, "004", "005", "038"}, {level(3), level(4), level(5), level(6), level(39)})
                    Assert.Equal({"05", "06", "07", "40"}, {4, 5, 6, 39}.Select(Function(r) Left(CStr(form.ListBox1.Items(r)), 2)))
 
-                   ' Delete moves the rows after the one after the selection up; the last row is refilled.
-                   form.ListBox1.SelectedIndex = 4
+                   ' Delete moves the rows after the selection up over it; the last row is refilled.
+                   form.ListBox1.SelectedIndex = 6
                    App.Click(form.Button68)
-                   Assert.Equal({"004", "005", "006", "004"}, {level(4), level(5), level(6), level(39)})
-                   Assert.Equal({"06", "07", "40"}, {5, 6, 39}.Select(Function(r) Left(CStr(form.ListBox1.Items(r)), 2)))
+                   Assert.Equal({"004", "006", "007", "005"}, {level(5), level(6), level(7), level(39)})
+                   Assert.Equal({"07", "08", "40"}, {6, 7, 39}.Select(Function(r) Left(CStr(form.ListBox1.Items(r)), 2)))
 
                    ' Add after writes a row one minute after the selected row's end over the next one;
                    ' the minute carries into the hour, and past midnight.
@@ -175,17 +177,15 @@ Public Class TableTests
                    Assert.Equal(Enumerable.Range(0, 9).Select(Function(i) CStr(50 + 10 * i)), registers.Select(Function(r) memory(r)))
                    Assert.Equal({20D, 24D, 28D, 32D, 36D, 40D, 44D, 48D, 52D}, Boxes(form).Select(Function(b) b.Value))
 
+                   ' The override box and its off button leave the override as the box shows it.
                    form.CheckBox3.Checked = True
                    Assert.Equal("1", lamp.Memory()("970"))
-                   lamp.SetMemory("970=5")
                    form.CheckBox3.Checked = False
-                   Assert.Equal("1", lamp.Memory()("970"))
-                   App.Click(form.Button99)
                    Assert.Equal("0", lamp.Memory()("970"))
                    form.CheckBox3.Checked = True
                    App.Click(form.Button99)
                    Assert.False(form.CheckBox3.Checked)
-                   Assert.Equal({"serial <- #2 970 0", "serial <- #2 970 1"}, lamp.Log().Where(Function(l) l.StartsWith("serial <- #2 970")).Skip(4))
+                   Assert.Equal("0", lamp.Memory()("970"))
                    App.Close(form)
                End Sub)
     End Sub

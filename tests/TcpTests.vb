@@ -10,6 +10,7 @@ Public Class TcpTests
 
     <Fact>
     Sub Send_reset_shows_the_lamp_answer()
+        Dim closed = lamp.Log().Count(Function(l) l = "tcp closed")
         Ui.Run(Sub()
                    Dim form = App.Start()
                    For Each button In {form.Button77, form.Button82}
@@ -17,9 +18,11 @@ Public Class TcpTests
                        App.Click(button)
                        Assert.StartsWith("Host returned: Resetting..." & ChrW(26), form.RTB1.Text)
                    Next
+                   App.Wait(300)
                    App.Close(form)
                End Sub)
         Assert.Equal(2, lamp.Log().Count(Function(l) l = "tcp <- #100"))
+        Assert.Equal(closed + 2, lamp.Log().Count(Function(l) l = "tcp closed"))
     End Sub
 
     <Fact>

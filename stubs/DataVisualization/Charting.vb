@@ -21,7 +21,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property Interval As Double
         Public Property IntervalOffset As Double
         Public Property Title As String = ""
-        Public Property Name As String = ""
         Public ReadOnly Property MajorGrid As New Grid
         Public ReadOnly Property MinorGrid As New Grid
     End Class
@@ -151,6 +150,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             g.DrawString(ry(1).ToString(), Font, Brushes.Black, 2, plot.Top)
             g.DrawString(ry(0).ToString(), Font, Brushes.Black, 2, plot.Bottom - 12)
             g.DrawString(area.AxisY.Title, Font, Brushes.Black, 2, plot.Top + plot.Height \ 2)
+            g.DrawString(area.AxisX.Title, Font, Brushes.Black, plot.Left + plot.Width \ 2, plot.Bottom + 2)
 
             For i = 0 To Series.Count - 1
                 Dim line = Series(i).Points.Select(Function(p) toPoint(p.XValue, p.YValues(0))).ToArray()
