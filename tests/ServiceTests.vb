@@ -181,7 +181,8 @@ Public Class ServiceTests
                        boxes(i).Checked = True
                        Assert.True(pickers(i).Enabled)
                    Next
-                   Dim dates = {Today.AddDays(-10), Today.AddDays(-300), Today, New Date(2013, 1, 1)}
+                   ' A date after today shows an empty bar.
+                   Dim dates = {Today.AddDays(-10), Today.AddDays(-300), Today.AddDays(5), New Date(2013, 1, 1)}
                    For i = 0 To 3
                        pickers(i).Value = dates(i)
                    Next
