@@ -420,8 +420,6 @@ Partial Public Class Form1
 
             reader = File.OpenText(openFileDialog1.FileName)
             RichTextBox1.Rtf = reader.ReadToEnd
-            reader.Close()
-            myStream.Close()
 
         Catch Ex As Exception
             If openFileDialog1.FileName <> "" Then MsgBox(Ex.Message, MsgBoxStyle.Critical)
