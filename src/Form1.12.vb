@@ -74,7 +74,7 @@ Partial Public Class Form1
 
         ' Schedule values here are minutes after midnight, matching the 0..1440 chart axis: 1080 =
         ' 18*60.
-        write("#2" & vbCr & 4 & vbCr & 600 & vbCr) '' relay1 set to OFF at 10 PM
+        write("#2" & vbCr & 4 & vbCr & 600 & vbCr) '' relay1 set to OFF at 10 AM
 
         write("#2" & vbCr & 6 & vbCr & 1080 & vbCr) '' relay1 set to ON at 18 PM
 
