@@ -1,4 +1,4 @@
-''' <summary>Issue "The lamp stand-in ...": connect, emergency connect and disconnect.</summary>
+''' <summary>Connect, emergency connect and disconnect, with the lamp stand-in.</summary>
 Public Class ConnectTests
     Implements IClassFixture(Of Lamp)
 

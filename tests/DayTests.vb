@@ -1,4 +1,4 @@
-''' <summary>Issue "Day settings, clock, moon, status and clock-drift jobs".</summary>
+''' <summary>Day settings, clock, moon, status and clock drift.</summary>
 Public Class DayTests
     Implements IClassFixture(Of Lamp)
 

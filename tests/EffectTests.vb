@@ -1,4 +1,4 @@
-''' <summary>Issue "PAR scenario, program, preset, channel and effect jobs": channels and effects.</summary>
+''' <summary>Channels and effects.</summary>
 Public Class EffectTests
     Implements IClassFixture(Of Lamp)
 

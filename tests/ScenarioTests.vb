@@ -1,4 +1,4 @@
-''' <summary>Issue "PAR scenario, program, preset, channel and effect jobs": the PAR scenario page.</summary>
+''' <summary>The PAR scenario page: scenarios, programs and presets.</summary>
 Public Class ScenarioTests
     Implements IClassFixture(Of Lamp)
 

@@ -1,4 +1,4 @@
-''' <summary>Issue "Service jobs: reset, firmware upload, erase, factory defaults, backup and restore, lamp wear".</summary>
+''' <summary>Service: reset, firmware upload, erase, factory defaults, backup and restore, lamp wear.</summary>
 Public Class ServiceTests
     Implements IClassFixture(Of Lamp)
 

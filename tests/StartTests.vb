@@ -1,4 +1,4 @@
-''' <summary>Issue "Form1's window": Load, FormClosing and the menu.</summary>
+''' <summary>Form1's window: Load, FormClosing and the menu.</summary>
 Public Class StartTests
 
     <Fact>

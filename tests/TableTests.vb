@@ -1,4 +1,4 @@
-''' <summary>Issue "PAR table, table chart, spectrum and live override jobs".</summary>
+''' <summary>The PAR table, its chart, the spectrum and live override.</summary>
 Public Class TableTests
     Implements IClassFixture(Of Lamp)
 

@@ -1,4 +1,4 @@
-''' <summary>Issue "TCP/IP jobs": the program talks to the lamp at MIREREX.ini's Lamp_ip (127.0.0.1 here).</summary>
+''' <summary>TCP/IP: the program talks to the lamp at MIREREX.ini's Lamp_ip (127.0.0.1 here).</summary>
 Public Class TcpTests
     Implements IClassFixture(Of Lamp)
 
@@ -65,7 +65,7 @@ Public Class TcpTests
     End Sub
 
     <Fact>
-    Sub Without_a_lamp_a_tcp_job_fails_and_the_program_goes_on()
+    Sub Without_a_lamp_a_tcp_command_fails_and_the_program_goes_on()
         lamp.Stop()
         Try
             Ui.Run(Sub()
