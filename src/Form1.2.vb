@@ -57,11 +57,9 @@ Partial Public Class Form1
         Dim z As Byte
         Dim m As Byte
         Dim s, ss As Integer
-        Dim qfase As String
         Dim moon As Integer
         Dim d As Integer
         Dim diff As TimeSpan
-        Dim result As String
 
         RTB1.Text = RTB1.Text + "Attempting to connect DrasaRex lamp" + Chr(13)
         RTB1.Refresh()
@@ -80,9 +78,7 @@ Partial Public Class Form1
             Button83.Enabled = True : Button83.Update()
             statustx()
 
-            Dim dz As Date = Today
-            Dim d2 As Date = DateTimePicker5.Value
-            diff = dz - d2
+            diff = Today - DateTimePicker5.Value
             moon = diff.Days
             ' The phase day runs 1..29: 45 days gives 16, today and 29 days back give 29, and a
             ' picker date one day in the future gives 28.
@@ -92,9 +88,7 @@ Partial Public Class Form1
             Label53.Text = diff.Days
             Label53.Update()
             Label55.Text = moon : Label55.Update()
-            result = moon
-
-            Select Case result
+            Select Case moon
                 Case 1 : PictureBox2.Image = My.Resources.Resources._1
                 Case 2 : PictureBox2.Image = My.Resources.Resources._2
                 Case 3 : PictureBox2.Image = My.Resources.Resources._3
@@ -130,18 +124,18 @@ Partial Public Class Form1
             PictureBox2.Update()
 
             If moon = 1 Or moon = 2 Or moon = 3 Or moon = 27 Or moon = 28 Or moon = 29 Then
-                qfase = "Full" : Label53.Text = qfase : Label53.Update()
+                Label53.Text = "Full" : Label53.Update()
             End If
 
             If moon = 14 Or moon = 15 Or moon = 16 Then
-                qfase = "New" : Label53.Text = qfase : Label53.Update()
+                Label53.Text = "New" : Label53.Update()
             End If
 
             If moon = 4 Or moon = 5 Or moon = 6 Or moon = 7 Or moon = 8 Or moon = 9 Or moon = 10 Or moon = 11 Or moon = 12 Or moon = 13 Then
-                qfase = "1st quarter" : Label53.Text = qfase : Label53.Update()
+                Label53.Text = "1st quarter" : Label53.Update()
             End If
             If moon = 17 Or moon = 18 Or moon = 19 Or moon = 20 Or moon = 21 Or moon = 22 Or moon = 23 Or moon = 24 Or moon = 25 Or moon = 26 Then
-                qfase = "3rd quarter" : Label53.Text = qfase : Label53.Update()
+                Label53.Text = "3rd quarter" : Label53.Update()
             End If
 
             'sunrise:
@@ -446,39 +440,39 @@ err_jmp:
     Private Sub get_moonpower()
         statustx()
         write("#5" + Chr(13))
-        Dim ck As Integer
-        ck = Val(rx)
+        Dim moon_power As Integer
+        moon_power = Val(rx)
         ' Setting Value outside the control's Minimum..Maximum throws ArgumentOutOfRangeException,
         ' and this routine has no handler.
-        NumericUpDown2.Value = ck
+        NumericUpDown2.Value = moon_power
         statusrx()
     End Sub
 
     Private Sub get_sunrise()
-        Dim zw As Integer
+        Dim minutes As Integer
         statustx()
         write("#1" + Chr(13) + "10" + Chr(13))
-        zw = Val(rx)
-        convert_int_time(zw)
+        minutes = Val(rx)
+        convert_int_time(minutes)
         DateTimePicker1.Text = str_time
         statusrx()
     End Sub
 
     Private Sub get_dpower()
-        Dim ck As Integer
+        Dim daily_power As Integer
         statustx()
         write("#4" + Chr(13))
-        ck = Val(rx)
-        NumericUpDown1.Value = ck   ' daily power is updated
+        daily_power = Val(rx)
+        NumericUpDown1.Value = daily_power   ' daily power is updated
         statusrx()
     End Sub
 
     Private Sub get_sunset()
-        Dim z As Integer
+        Dim minutes As Integer
         statustx()   ' transmission starts
         write("#1" + Chr(13) + "12" + Chr(13)) ' read sunset time from DrasaRex lamp
-        z = Val(rx)
-        convert_int_time(z)
+        minutes = Val(rx)
+        convert_int_time(minutes)
         DateTimePicker2.Text = str_time
         statusrx()
     End Sub

@@ -33,17 +33,11 @@ Partial Public Class Form1
         GroupBox27.Text = "Memory firmware upgrade progress"
 
         Dim strm As System.IO.FileStream 'Declare a Filestream data type to read the bin file
-        Dim lnValue As Byte 'Variable to store each byte read
         Dim binreader As BinaryReader
-        Dim lngLength As Integer 'Byte count into the Intel Hex file
-        Dim intCounter As Integer 'Loop variable
-        Dim chrArr(512) As String 'Array to hold each byte read from Intel Hex File
 
         Dim I As Integer 'Used as loop variable
-        Dim arr() As Byte 'Declare a byte array
         Dim DataArr() As Byte
         Dim ChS() As Byte
-        Dim firm_size As Integer 'Variable to hold file length
         Dim fill_size As Integer
         Dim control As Byte
         Dim fill As Integer
@@ -54,18 +48,16 @@ Partial Public Class Form1
         binreader = New BinaryReader(strm)
 
         Dim bin_memory(64000) As Byte
-        Dim hex_memory(64000) As Byte
 
         ReDim ChS(128)
 
-        Dim dut As Integer
-        Dim flash_string As String
-        Dim calc As Object
+        Dim checksum As Integer
+        Dim reply As Object
 
         RTB1.Text = RTB1.Text & "Firmware image choosed. CRC calculating..." & vbCr
         RTB1.Refresh()
 
-        Dim n, temp_p As Integer
+        Dim n, block_end As Integer
 
         ' Files longer than bin_memory (64001 bytes) throw here, and the padding below must fit as
         ' well.
@@ -97,10 +89,8 @@ Partial Public Class Form1
         VProgressBar1.Maximum = firmware_len
 
         Dim idx As Byte
-        Dim outh2 As String
         Dim b As Integer
         Dim byte_ch As Byte
-        Dim cont_rx As Integer
 
         idx = 0
         B = 0
@@ -182,8 +172,8 @@ Partial Public Class Form1
             SerialPort1.Write(DataArr, 0, 1)
 
             ' Block B covers bytes (B-1)*128 through B*128-1, so block 3 sends 256 to 383.
-            temp_p = B * 128
-            n = temp_p - 128
+            block_end = B * 128
+            n = block_end - 128
 
             byte_ch = 255 - idx '#CRC4
 
@@ -194,9 +184,9 @@ Partial Public Class Form1
             SerialPort1.Write(DataArr, 0, 1)
 
             byte_ch = 0
-            dut = 0
+            checksum = 0
 
-            For i = n To temp_p - 1
+            For i = n To block_end - 1
 
                 ReDim ChS(0)
 
@@ -204,7 +194,7 @@ Partial Public Class Form1
 
                 SerialPort1.Write(ChS, 0, 1)
 
-                dut = dut + bin_memory(i)
+                checksum = checksum + bin_memory(i)
 
                 VProgressBar1.Value = i
                 VProgressBar1.Update()
@@ -213,36 +203,34 @@ Partial Public Class Form1
 
             ' The checksum is the low byte of the 32-bit sum: bytes summing to 1000 send 1000 mod
             ' 256 = 232. ChS(0) is the low byte because BitConverter is little-endian here.
-            ChS = BitConverter.GetBytes(dut)
-            flash_string = ChS(0).ToString
-
-            dut = Val(flash_string)
+            ChS = BitConverter.GetBytes(checksum)
+            checksum = Val(ChS(0).ToString)
 
             ReDim ChS(0)
 
-            ChS(0) = dut
+            ChS(0) = checksum
 
             SerialPort1.Write(ChS, 0, 1)
 
-            dut = 0
+            checksum = 0
 
             ' The reply is awaited for ReadTimeout at most; ReadByte then fails if none came.
             waited = Now
             Do
             Loop Until SerialPort1.BytesToRead > 0 Or (Now - waited).TotalMilliseconds > SerialPort1.ReadTimeout
 
-            calc = SerialPort1.ReadByte()
+            reply = SerialPort1.ReadByte()
 
             ' 6 is ACK; any other reply, including NAK, ends the transfer without resending the
             ' block.
-            If calc <> 6 Then
+            If reply <> 6 Then
                 GoTo fw_error
             End If
 
             control = 1
         Loop
 fw_error:
-        RTB1.Text = RTB1.Text & idx & " " & B & " " & calc & " CRC ERROR" & Chr(13)
+        RTB1.Text = RTB1.Text & idx & " " & B & " " & reply & " CRC ERROR" & Chr(13)
         SerialPort1.Close()
         SerialPort1.Dispose()
 
@@ -274,8 +262,7 @@ fw_error:
 
         result = MsgBox("Are you sure that you want to erase lamp memory. After this operation your lamp will not work properly and it will work only in service mode.", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm action")
         Me.Refresh()
-        ' 6 is the Yes result of MsgBox.
-        If result = 6 Then
+        If result = MsgBoxResult.Yes Then
             result = 0
             RTB1.Text = RTB1.Text & "Memory erasing, please wait..." & vbCr
             RTB1.Refresh()
@@ -440,14 +427,14 @@ fw_error:
 
         write("#1" & vbCr & "948" & vbCr)
 
-        Dim param_add, val_par, data_old As Integer
+        Dim param_add, val_par As Integer
         Dim A As String
-        Dim val_cct As Byte
+        Dim program_mounted As Byte
 
         ' Parameter 948 equal to 1 means the table is not read from the lamp.
-        val_cct = Val(rx)
+        program_mounted = Val(rx)
 
-        If val_cct <> 1 Then
+        If program_mounted <> 1 Then
 
             Dim n As Integer
 
@@ -550,7 +537,7 @@ fw_error:
 
         End If
 
-        If val_cct = 1 Then
+        If program_mounted = 1 Then
             RTB1.Clear()
             RTB1.Text = RTB1.Text & "Bali PAR Program mounted. Reading PAR table from lamp disabled." & vbCr
             RTB1.Refresh()
@@ -560,56 +547,43 @@ fw_error:
     End Sub
 
     Private Sub Button8_Click_1(sender As System.Object, e As System.EventArgs) Handles Button8.Click
-        Dim row, i, A As String
-        Dim count, k As Byte
+        Dim row As String
+        Dim k As Byte
 
         ListBox1.Items.Clear()
 
         ' Resets the table to 39 default rows with 00:00 times and every value 100, in the column
         ' layout read_item expects.
         For k = 1 To 39
-            count = k
-            A = "   00:00   00:00   "
+            row = "   00:00   00:00   "
 
-            i = Format(count, "00")
-            A = i & A
+            row = Format(k, "00") & row
 
-            i = Format(100, "000")
-            A = A & i
-            A = A & "   "
+            row = row & Format(100, "000")
+            row = row & "   "
 
-            i = Format(100, "000")
-            A = A & i
-            A = A & "   "
+            row = row & Format(100, "000")
+            row = row & "   "
 
-            i = Format(100, "000")
-            A = A & i
-            A = A & "   "
+            row = row & Format(100, "000")
+            row = row & "   "
 
-            i = Format(100, "000")
-            A = A & i
-            A = A & "   "
+            row = row & Format(100, "000")
+            row = row & "   "
 
-            i = Format(100, "000")
-            A = A & i
-            A = A & "   "
+            row = row & Format(100, "000")
+            row = row & "   "
 
-            i = Format(100, "000")
-            A = A & i
-            A = A & "   "
+            row = row & Format(100, "000")
+            row = row & "   "
 
-            i = Format(100, "000")
-            A = A & i
-            A = A & "   "
+            row = row & Format(100, "000")
+            row = row & "   "
 
-            i = Format(100, "000")
-            A = A & i
-            A = A & "   "
+            row = row & Format(100, "000")
+            row = row & "   "
 
-            i = Format(100, "000")
-            A = A & i
-
-            row = A
+            row = row & Format(100, "000")
 
             ListBox1.Items.Add(row)
 

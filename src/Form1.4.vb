@@ -88,7 +88,7 @@ Partial Public Class Form1
         write("#1" & Chr(13) & 8 & Chr(13))
         ' rx is taken as the reply to the request written just before it.
         x = Val(rx)
-        NumericUpDown1.Value = CInt(x)
+        NumericUpDown1.Value = x
         statusrx()
 
         statustx()
@@ -108,7 +108,7 @@ Partial Public Class Form1
         ' 120. The division is not integer division, so a result such as 1.5 is rounded to the
         ' nearest even whole number when stored in z.
         z = z / 60
-        NumericUpDown5.Value = CInt(z)
+        NumericUpDown5.Value = z
 
         ' The time windows sit at even addresses from 1100 to 1114 in start/end pairs. Button18
         ' must write the pickers in this same order.

@@ -95,33 +95,31 @@ errorhandler:
             ComboBox1.Items.Add(comname)
         Next comname
 
-        Dim mydata As String
         ListBox1.Items.Clear()
         For index = 1 To 40
             ' Each row has the two-digit slot number, two times and nine levels of three digits,
             ' e.g. "07   00:00   00:00   100   100 ...".
-            mydata = Format(index, "00") & "   00:00" & "   00:00   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000")
-            ListBox1.Items.Add(mydata)
+            ListBox1.Items.Add(Format(index, "00") & "   00:00" & "   00:00   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000"))
         Next index
         ' Wczytanie nastawow z pliku MIREREX.ini (nastawy dla dzialania sterownika w przypadku braku komunikacji z komputerem)
 
 
         ini = New IniFile(My.Application.Info.DirectoryPath & "\MIREREX.ini")
-        Dim temp As String
+        Dim setting As String
 
 
         ' A missing key gives "no data", which becomes both the port name and the combo text, and
         ' is written back unchanged when the form closes.
-        temp = ini.GetString("Settings", "Comportname", "no data")
-        portcomname = temp
-        ComboBox1.Text = temp
+        setting = ini.GetString("Settings", "Comportname", "no data")
+        portcomname = setting
+        ComboBox1.Text = setting
 
-        temp = ini.GetString("Settings", "Enable_tcrit", "no data")
+        setting = ini.GetString("Settings", "Enable_tcrit", "no data")
         ' Val reads only a leading number, so the "no data" default or any other non-numeric text
         ' gives 0.
-        enable_tcrit = Val(temp)
+        enable_tcrit = Val(setting)
 
-        ' The TCP jobs connect to this address; the lamp answers at 169.254.1.1 unless the file
+        ' The TCP clients connect to this address; the lamp answers at 169.254.1.1 unless the file
         ' names another.
         lamp_ip = ini.GetString("Settings", "Lamp_ip", "169.254.1.1")
 
