@@ -22,16 +22,16 @@ Partial Public Class Form1
     Private Sub Button17_Click_1(sender As Object, e As EventArgs) Handles Button17.Click
 
         statustx()
-        Dim today As DateTime = DateTimePicker5.Value
+        Dim chosenDate As DateTime = DateTimePicker5.Value
         Dim origin As New DateTime(2000, 1, 1)
         ' Day numbers count from 2000-01-01 as day 1, because the origin is moved back one day.
         ' The origin day gives 1, and nine days after it gives 10. Button4 reverses this with
         ' AddDays(n - 1), so the two must change together.
-        Dim diff = today.Subtract(origin.AddDays(-1)).Days
+        Dim dayNumber = chosenDate.Subtract(origin.AddDays(-1)).Days
         ' A "#2" frame is the register address followed by the value, each ended by a carriage
         ' return. A "#1" frame carries only the address, and the reply is taken from rx
         ' afterwards.
-        write("#2" & Chr(&HD) & "12" & Chr(&HD) & diff & Chr(&HD))
+        write("#2" & Chr(&HD) & "12" & Chr(&HD) & dayNumber & Chr(&HD))
         write("#2" & Chr(&HD) & "16" & Chr(&HD) & NumericUpDown2.Value & Chr(&HD))
 
         ' Register 14 follows CheckBox7 and register 932 follows CheckBox2, each sent as 1 or 0.
@@ -55,27 +55,22 @@ Partial Public Class Form1
 
         End If
 
-        Dim part1 As DateTime = DateTime.Today
-
-        Dim part2 As DateTime = DateTimePicker5.Value
-        Dim t As TimeSpan = part1 - part2
-        Dim tdy As Integer = t.Days
+        Dim age As TimeSpan = DateTime.Today - DateTimePicker5.Value
+        Dim phaseDay As Integer = age.Days
         ' The phase day runs 1..29: today and 29 days back give 29.
-        tdy = (tdy Mod 29 + 28) Mod 29 + 1
+        phaseDay = (phaseDay Mod 29 + 28) Mod 29 + 1
 
 
         Label52.Text = DateTimePicker5.Value
         Label52.Update()
         ' Label53 shows the day difference only until one of the phase checks below replaces it
         ' with a phase name.
-        Label53.Text = t.Days
+        Label53.Text = age.Days
         Label53.Update()
-        Label55.Text = tdy
+        Label55.Text = phaseDay
         Label55.Update()
-        Dim str1 As String
-        str1 = tdy
 
-        Select Case str1
+        Select Case phaseDay
             Case 1
                 PictureBox2.Image = My.Resources._1
             Case 2
@@ -138,30 +133,30 @@ Partial Public Class Form1
 
         PictureBox2.Update()
 
-        Dim Str As String
+        Dim phaseName As String
 
-        If tdy = 1 Or tdy = 2 Or tdy = 3 Or tdy = 27 Or tdy = 28 Or tdy = 29 Then
-            Str = "Full moon"
-            Label53.Text = Str
+        If phaseDay = 1 Or phaseDay = 2 Or phaseDay = 3 Or phaseDay = 27 Or phaseDay = 28 Or phaseDay = 29 Then
+            phaseName = "Full moon"
+            Label53.Text = phaseName
             Label53.Update()
         End If
-        If tdy = 14 Or tdy = 15 Or tdy = 16 Then
+        If phaseDay = 14 Or phaseDay = 15 Or phaseDay = 16 Then
 
-            Str = "New moon"
-            Label53.Text = Str
+            phaseName = "New moon"
+            Label53.Text = phaseName
             Label53.Update()
 
         End If
 
-        If tdy = 4 Or tdy = 5 Or tdy = 6 Or tdy = 7 Or tdy = 8 Or tdy = 9 Or tdy = 10 Or tdy = 11 Or tdy = 12 Or tdy = 13 Then
+        If phaseDay = 4 Or phaseDay = 5 Or phaseDay = 6 Or phaseDay = 7 Or phaseDay = 8 Or phaseDay = 9 Or phaseDay = 10 Or phaseDay = 11 Or phaseDay = 12 Or phaseDay = 13 Then
 
-            Str = "I quarter"
-            Label53.Text = Str
+            phaseName = "I quarter"
+            Label53.Text = phaseName
             Label53.Update()
         End If
-        If tdy = 17 Or tdy = 18 Or tdy = 19 Or tdy = 20 Or tdy = 21 Or tdy = 22 Or tdy = 23 Or tdy = 24 Or tdy = 25 Or tdy = 26 Then
-            Str = "II quarter"
-            Label53.Text = Str
+        If phaseDay = 17 Or phaseDay = 18 Or phaseDay = 19 Or phaseDay = 20 Or phaseDay = 21 Or phaseDay = 22 Or phaseDay = 23 Or phaseDay = 24 Or phaseDay = 25 Or phaseDay = 26 Then
+            phaseName = "II quarter"
+            Label53.Text = phaseName
             Label53.Update()
         End If
 
@@ -251,7 +246,7 @@ Partial Public Class Form1
         statusrx()
         pause(1000)
 
-        Dim settings As Byte = 0
+        Dim block As Byte = 0
 
 
         '  offset = 32 and 33 ( f = 0 or on(0xFFFF) )
@@ -269,14 +264,14 @@ Partial Public Class Form1
 
         ' Forty blocks of 22 bytes start at address 32. Each block holds eleven 2-byte words: the
         ' first two are set to 0 and the other nine to 100. Block 2 covers 76 to 96, and block 39
-        ' covers 890 to 910. settings is a Byte, which holds 39, and the progress bar maximum of
+        ' covers 890 to 910. block is a Byte, which holds 39, and the progress bar maximum of
         ' 39 matches the last block.
-        For settings = 0 To 39 Step 1
+        For block = 0 To 39 Step 1
 
-            VProgressBar1.Value = settings
+            VProgressBar1.Value = block
             VProgressBar1.Update()
 
-            location = settings * 22
+            location = block * 22
             location = location + 32
             write("#2" & Chr(&HD) & location & Chr(&HD) & 0 & Chr(&HD))
 
@@ -349,18 +344,18 @@ Partial Public Class Form1
         RTB1.Text = RTB1.Text & "Factory settings restored" & Chr(&HD)
         RTB1.Refresh()
 
-        Dim saving As String = RTB1.Text
+        Dim savedText As String = RTB1.Text
 
 
         ' The countdown goes from 30 to 0, which is 31 steps of one second. Each step rebuilds the
-        ' text from saving, so the new number replaces the previous one instead of piling up.
-        Dim pauses As Integer = 30
-        Do While pauses >= 0
+        ' text from savedText, so the new number replaces the previous one instead of piling up.
+        Dim secondsLeft As Integer = 30
+        Do While secondsLeft >= 0
 
-            RTB1.Text = saving & Chr(&HD) & "Data saving in progress. Please wait..  " & pauses
+            RTB1.Text = savedText & Chr(&HD) & "Data saving in progress. Please wait..  " & secondsLeft
             RTB1.Refresh()
             pause(1000)
-            pauses -= 1
+            secondsLeft -= 1
         Loop
         RTB1.Text = RTB1.Text & Chr(&HD) & "Done. Please restart your lamp and software.." & Chr(&HD)
         RTB1.Refresh()
@@ -372,19 +367,16 @@ Partial Public Class Form1
         ' NumericUpDown2, and flags 14, 932 and 1034 into their checkboxes.
         statustx()
         write("#1" & Chr(&HD) & 12 & Chr(&HD))   '+год +число
-        Dim date1 As String = rx
+        Dim dayReply As String = rx
         write("#1" & Chr(&HD) & 14 & Chr(&HD))
-        Dim date2 As String = rx
         write("#1" & Chr(&HD) & 16 & Chr(&HD))
-        Dim date3 As String = rx
 
         statusrx()
-        Dim liczba As Integer = Val(date1)
-        Dim today As New DateTime(2000, 1, 1)
+        Dim liczba As Integer = Val(dayReply)
+        Dim origin As New DateTime(2000, 1, 1)
         ' This reverses the day number sent by Button17: day 1 is 2000-01-01, so liczba - 1 days
         ' are added. A reply Val cannot parse gives 0, which lands one day before the origin.
-        Dim tomorrow = today.AddDays(liczba - 1)
-        DateTimePicker5.Value = tomorrow
+        DateTimePicker5.Value = origin.AddDays(liczba - 1)
         write("#1" & Chr(&HD) & 16 & Chr(&HD))
         ' The reply string is converted to Decimal. Text that is not a number, or a value outside
         ' the control's Minimum to Maximum, raises an exception.
@@ -393,37 +385,37 @@ Partial Public Class Form1
         write("#1" & Chr(&HD) & 14 & Chr(&HD))
         ' Val returns Double, and the conversion to Byte overflows on negatives or on values above
         ' 255. Replies other than 0 or 1 leave the checkbox as it was.
-        Dim am1 As Byte = Val(rx)
-        If am1 = 1 Then
+        Dim flag14 As Byte = Val(rx)
+        If flag14 = 1 Then
             CheckBox7.Checked = True
             CheckBox7.Update()
 
         End If
-        If am1 = 0 Then
+        If flag14 = 0 Then
             CheckBox7.Checked = False
             CheckBox7.Update()
         End If
         write("#1" & Chr(&HD) & 932 & Chr(&HD))   ' ночник
-        Dim am As Byte = Val(rx)
+        Dim flag932 As Byte = Val(rx)
 
 
-        If am = 1 Then
+        If flag932 = 1 Then
             CheckBox2.Checked = True
             CheckBox2.Update()
         End If
-        If am = 0 Then
+        If flag932 = 0 Then
             CheckBox2.Checked = False
             CheckBox2.Update()
         End If
         write("#1" & Chr(&HD) & 1034 & Chr(&HD))
-        Dim amm As Byte = Val(rx)
+        Dim flag1034 As Byte = Val(rx)
 
 
-        If amm = 1 Then
+        If flag1034 = 1 Then
             CheckBox19.Checked = True
             CheckBox19.Update()
         End If
-        If amm = 0 Then
+        If flag1034 = 0 Then
             CheckBox19.Checked = False
             CheckBox19.Update()
         End If
@@ -480,10 +472,9 @@ Partial Public Class Form1
     Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
         statustx()
         write("#1" & Chr(&HD) & 920 & Chr(&HD))
-        Dim b As Integer = CInt(Val(rx))
         ' A reply outside NumericUpDown3's Minimum to Maximum raises an exception before statusrx
         ' runs.
-        NumericUpDown3.Value = b
+        NumericUpDown3.Value = CInt(Val(rx))
         statusrx()
         NumericUpDown3.Update()
     End Sub

@@ -134,23 +134,22 @@ Partial Public Class Form1
     Private Sub Button27_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button27.Click
         'splitting RichTextBox data using char "," as separator
 
-        Dim sampleText As String = RichTextBox1.Text
         Dim arrResult() As String
         ' Starts at -1 so the first kept entry lands at index 0; after the loop it is the last
         ' kept index, or -1 when the text held no values.
-        Dim efectiveCount As Integer = -1
-        arrResult = Split(sampleText, ",")
+        Dim lastKept As Integer = -1
+        arrResult = Split(RichTextBox1.Text, ",")
 
         'Remove empty entries!
         For i As Integer = 0 To arrResult.Length - 1
             If arrResult(i) <> "" Then
-                efectiveCount += 1
-                arrResult(efectiveCount) = arrResult(i)
+                lastKept += 1
+                arrResult(lastKept) = arrResult(i)
             End If
         Next i
-        ' Keeps efectiveCount + 1 entries, e.g. "5,,7," splits into four parts and shrinks to
+        ' Keeps lastKept + 1 entries, e.g. "5,,7," splits into four parts and shrinks to
         ' {"5","7"}.
-        ReDim Preserve arrResult(efectiveCount)
+        ReDim Preserve arrResult(lastKept)
 
         Dim address As Integer = 0
         Dim datastr As String
@@ -187,13 +186,13 @@ Partial Public Class Form1
     Private Sub Button28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         statustx()
         write("#1" + vbCr + CStr(32) + vbCr)
-        Dim temp1 As String
+        Dim valueFrom32 As String
         ' Val turns the reply into a number, so a non-numeric reply is sent back as "0" and " 12x"
         ' as "12".
-        temp1 = Val(rx)
+        valueFrom32 = Val(rx)
 
         ' Copies the value read from address 32 into address 4.
-        write("#2" + vbCr + CStr(4) + vbCr + temp1 + vbCr)
+        write("#2" + vbCr + CStr(4) + vbCr + valueFrom32 + vbCr)
         statusrx()
     End Sub
 

@@ -16,11 +16,9 @@ Partial Public Class Form1
         Label1.Update()
 
         'korýtko
-        Dim e2 As Integer = 0
         ' Each variable holds the height of one chart point. The number in a name is not its
         ' wavelength; the AddXY calls below give the mapping, e.g. e22 is drawn at 465 nm.
         Dim e10, e12, e14, e16, e18, e20, e22, e24, e26, e28, e30, e32, e34, e36, e38, e40, e42, e44, e46, e48, e50, e52, e54, e56, e58, e60 As Integer
-        Dim x6 As Integer = 0
 
         ' Each right side is computed in Double, because / on integers yields Double. It is
         ' rounded once when assigned to Integer, and that rounding goes to the even number: 40 /
@@ -154,9 +152,7 @@ Partial Public Class Form1
         Label14.Update()
 
         'korýtko
-        Dim e2 As Integer = 0
         Dim e10, e12, e14, e16, e18, e20, e22, e24, e26, e28, e30, e32, e34, e36, e38, e40, e42, e44, e46, e48, e50, e52, e54, e56, e58, e60 As Integer
-        Dim x6 As Integer = 0
 
         e10 = VTrackBar5.Value / 80
         e12 = VTrackBar5.Value / 20 + VTrackBar2.Value / 40 + VTrackBar20.Value / 40
@@ -259,9 +255,7 @@ Partial Public Class Form1
         Label16.Update()
 
         'korýtko
-        Dim e2 As Integer = 0
         Dim e10, e12, e14, e16, e18, e20, e22, e24, e26, e28, e30, e32, e34, e36, e38, e40, e42, e44, e46, e48, e50, e52, e54, e56, e58, e60 As Integer
-        Dim x6 As Integer = 0
 
         e10 = VTrackBar5.Value / 80
         e12 = VTrackBar5.Value / 20 + VTrackBar2.Value / 40 + VTrackBar20.Value / 40

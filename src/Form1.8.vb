@@ -4,8 +4,9 @@ Partial Public Class Form1
     ''' <summary>
     ''' Redraws the spectrum chart from the current values of all sliders, not just VTrackBar5, so
     ''' the chart shows every channel whichever slider moved. The same formulas and plotting steps
-    ''' are repeated in the VTrackBar10 and VTrackBar2 handlers. A change to one copy must be made
-    ''' in all three, or the chart will differ depending on which slider moved last.
+    ''' are repeated in the ValueChanged handlers of VTrackBar2, 4, 6, 7, 8, 9, 10 and 20. A change
+    ''' to one copy must be made in all nine, or the chart will differ depending on which slider
+    ''' moved last.
     ''' </summary>
     Private Sub VTrackBar5_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VTrackBar5.ValueChanged
 
@@ -16,7 +17,6 @@ Partial Public Class Form1
         ' Update repaints the label at once, so the new number shows before the chart is rebuilt.
         Label23.Update()
 
-        Dim thr_amax As Integer = 0
         Dim y390 As Integer
         Dim y400 As Integer
         Dim y410 As Integer
@@ -43,7 +43,6 @@ Partial Public Class Form1
         Dim y620 As Integer
         Dim y630 As Integer
         Dim y640 As Integer
-        Dim wavecount As Integer = 0
 
         ' Each "/" here is floating-point division. Every term is a Double, the terms are summed,
         ' and the sum is rounded once when stored into the Integer. A tie rounds to the nearest
@@ -252,7 +251,6 @@ Partial Public Class Form1
 
         Label37.Text = VTrackBar10.Value
         Label37.Update()
-        Dim thr_amax As Integer = 0
         Dim y390 As Integer
         Dim y400 As Integer
         Dim y410 As Integer
@@ -279,9 +277,8 @@ Partial Public Class Form1
         Dim y620 As Integer
         Dim y630 As Integer
         Dim y640 As Integer
-        Dim wavecount As Integer = 0
 
-        ' These formulas must stay identical to the ones in the VTrackBar5 and VTrackBar2
+        ' These formulas must stay identical to the ones in the other spectrum slider
         ' handlers, or the chart will change shape depending on which slider was moved.
         y390 = VTrackBar5.Value / 80
 
@@ -465,7 +462,6 @@ Partial Public Class Form1
 
         Label38.Text = VTrackBar2.Value
         Label38.Update()
-        Dim thr_amax As Integer = 0
         Dim y390 As Integer
         Dim y400 As Integer
         Dim y410 As Integer
@@ -492,9 +488,8 @@ Partial Public Class Form1
         Dim y620 As Integer
         Dim y630 As Integer
         Dim y640 As Integer
-        Dim wavecount As Integer = 0
 
-        ' These formulas must stay identical to the ones in the VTrackBar5 and VTrackBar10
+        ' These formulas must stay identical to the ones in the other spectrum slider
         ' handlers.
         y390 = VTrackBar5.Value / 80
 

@@ -16,9 +16,7 @@ Partial Public Class Form1
         ' ahead of the chart work below.
         Label89.Update()
         Dim result As Integer = 0
-        Dim data As Integer
 
-        Dim cad3 As Integer = 0
         ' Each A value is one chart point, built as a weighted sum of slider values. Every "/"
         ' gives a Double, so the whole sum is rounded once when stored in the Integer, with halves
         ' going to the even neighbour. For example, VTrackBar5 = 40 gives A40 = 40 / 80 = 0.5,
@@ -136,10 +134,8 @@ Partial Public Class Form1
         Label40.Text = VTrackBar7.Value
         Label40.Update()
         Dim result As Integer = 0
-        Dim data As Integer
 
-        Dim cad3 As Integer = 0
-        ' This block must match the VTrackBar20 and VTrackBar8 handlers term for term. Whichever
+        ' This block must match the other spectrum slider handlers term for term. Whichever
         ' slider moved last redraws the chart, so a formula changed in only one handler makes the
         ' preview depend on which slider was touched.
         Dim A40, A39, A38, A37, A36, A35, A34, A33, A32, A31, A30, A29, A28, A27, A26, A25, A23, A22, A21, A20, A19, A18, A17, A16, A15, A14 As Integer
@@ -242,11 +238,9 @@ Partial Public Class Form1
         Label43.Text = VTrackBar8.Value
         Label43.Update()
         Dim result As Integer = 0
-        Dim data As Integer
 
-        Dim cad3 As Integer = 0
-        ' These formulas must stay identical to the VTrackBar20 and VTrackBar7 handlers, because
-        ' any of the three can be the last to redraw the chart.
+        ' These formulas must stay identical to the other spectrum slider handlers, because
+        ' any of them can be the last to redraw the chart.
         Dim A40, A39, A38, A37, A36, A35, A34, A33, A32, A31, A30, A29, A28, A27, A26, A25, A23, A22, A21, A20, A19, A18, A17, A16, A15, A14 As Integer
         A40 = (VTrackBar5.Value / 80)
         A39 = (VTrackBar5.Value / 20) + (VTrackBar2.Value / 40) + (VTrackBar20.Value / 40)
@@ -345,7 +339,7 @@ Partial Public Class Form1
     Private Sub Button45_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button45.Click
 
         Dim OpenFileDialog1 As New OpenFileDialog()
-        Dim texts As System.IO.StreamReader
+        Dim reader As System.IO.StreamReader
 
         RichTextBox1.Clear()
 
@@ -357,15 +351,15 @@ Partial Public Class Form1
 
         Try
             OpenFileDialog1.OpenFile().Close()
-            texts = File.OpenText(OpenFileDialog1.FileName)
+            reader = File.OpenText(OpenFileDialog1.FileName)
             ' Rtf expects RTF markup. A file in another format, or a cancelled dialog with no file
             ' name, raises an exception that is caught here, and the box stays cleared from above.
-            RichTextBox1.Rtf = texts.ReadToEnd
+            RichTextBox1.Rtf = reader.ReadToEnd
         Catch ex As Exception
             If OpenFileDialog1.FileName <> "" Then MsgBox(ex.Message, MsgBoxStyle.Critical)
             Exit Sub
         Finally
-            If texts IsNot Nothing Then texts.Close()
+            If reader IsNot Nothing Then reader.Close()
         End Try
         RichTextBox1.Update()
         ' The check box is set once the file has loaded.
@@ -379,21 +373,21 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Button44_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button44.Click
 
-        Dim stream_string As String = RichTextBox1.Text
         ' Splitting on "," leaves everything else, including spaces and line breaks, inside the
         ' entries. For example, "10,,20," yields "10", "", "20", "" before the empty entries are
         ' dropped.
-        Dim asplit() As String = Split(stream_string, ",")
-        Dim cc3 As Integer = -1
+        Dim asplit() As String = Split(RichTextBox1.Text, ",")
+        Dim lastKept As Integer = -1
 
-        ' Moves each non-empty entry down to the next free slot, so cc3 ends as the index of the
-        ' last kept entry. "10,,20," ends with cc3 = 1. If every entry is empty, cc3 stays -1.
-        For cc2 = 0 To asplit.Length - 1
-            If asplit(cc2) <> "" Then : cc3 = cc3 + 1 : asplit(cc3) = asplit(cc2) : End If
+        ' Moves each non-empty entry down to the next free slot, so lastKept ends as the index of
+        ' the last kept entry. "10,,20," ends with lastKept = 1. If every entry is empty, lastKept
+        ' stays -1.
+        For readIndex = 0 To asplit.Length - 1
+            If asplit(readIndex) <> "" Then : lastKept = lastKept + 1 : asplit(lastKept) = asplit(readIndex) : End If
         Next
 
         ' Trims the array to the kept entries and keeps their original order.
-        ReDim Preserve asplit(cc3)
+        ReDim Preserve asplit(lastKept)
         Dim Address As Integer = 0
 
         VProgressBar1.Maximum = asplit.Length - 1
