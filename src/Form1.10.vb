@@ -16,7 +16,6 @@ Partial Public Class Form1
 
     Private Sub Button46_Click(sender As System.Object, e As System.EventArgs) Handles Button46.Click
         Dim j As Integer
-        Dim strum As String
         Dim myStream As IO.StreamWriter
         Dim saveFileDialog1 As New SaveFileDialog()
 
@@ -147,7 +146,7 @@ Partial Public Class Form1
         ' gets the scaled value, the lamp gets the raw slider value.
         slider_val = (VTrackBar19.Value / 2.5)
 
-        NumericUpDown4.Value = CDec(slider_val)
+        NumericUpDown4.Value = slider_val
         If SerialPort1.IsOpen = True Then
             ' The test is on Enabled, so the value is sent whenever the box is enabled, ticked or
             ' not.
@@ -164,7 +163,7 @@ Partial Public Class Form1
         Dim slider_val As Byte
         slider_val = (VTrackBar14.Value / 2.5)
 
-        NumericUpDown6.Value = CDec(slider_val)
+        NumericUpDown6.Value = slider_val
 
         If SerialPort1.IsOpen = True Then
             If CheckBox3.Enabled = True Then
@@ -180,7 +179,7 @@ Partial Public Class Form1
         Dim slider_val As Byte
         slider_val = (VTrackBar13.Value / 2.5)
 
-        NumericUpDown9.Value = CDec(slider_val)
+        NumericUpDown9.Value = slider_val
 
         If SerialPort1.IsOpen = True Then
             If CheckBox3.Enabled = True Then
@@ -196,7 +195,7 @@ Partial Public Class Form1
         Dim slider_val As Byte
         slider_val = (VTrackBar11.Value / 2.5)
 
-        NumericUpDown8.Value = CDec(slider_val)
+        NumericUpDown8.Value = slider_val
 
         If SerialPort1.IsOpen = True Then
             If CheckBox3.Enabled = True Then
@@ -214,7 +213,7 @@ Partial Public Class Form1
         Dim slider_val As Byte
         slider_val = (VTrackBar17.Value / 2.5)
 
-        NumericUpDown10.Value = CDec(slider_val)
+        NumericUpDown10.Value = slider_val
 
         If SerialPort1.IsOpen = True Then
             If CheckBox3.Enabled = True Then
@@ -230,7 +229,7 @@ Partial Public Class Form1
         Dim slider_val As Byte
         slider_val = (VTrackBar12.Value / 2.5)
 
-        NumericUpDown11.Value = CDec(slider_val)
+        NumericUpDown11.Value = slider_val
 
         If SerialPort1.IsOpen = True Then
             If CheckBox3.Enabled = True Then
@@ -247,7 +246,7 @@ Partial Public Class Form1
         Dim slider_val As Byte
         slider_val = (VTrackBar18.Value / 2.5)
 
-        NumericUpDown12.Value = CDec(slider_val)
+        NumericUpDown12.Value = slider_val
 
         If SerialPort1.IsOpen = True Then
             If CheckBox3.Enabled = True Then
@@ -264,7 +263,7 @@ Partial Public Class Form1
         ' Here the raw value goes into the Byte before dividing, so it must stay within 0 to 255.
         slider_val = (VTrackBar16.Value)
 
-        NumericUpDown13.Value = CDec(slider_val / 2.5)
+        NumericUpDown13.Value = slider_val / 2.5
 
         If SerialPort1.IsOpen = True Then
             If CheckBox3.Enabled = True Then
@@ -282,7 +281,7 @@ Partial Public Class Form1
     Private Sub Button28_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button28.Click
 
         Dim cc1 As Byte
-        Dim time1, time_rc As Integer
+        Dim address, time_rc As Integer
         Dim str_17 As String
         Dim transfer_time As Date
         Dim duration_time As Date
@@ -304,48 +303,48 @@ Partial Public Class Form1
             transfer_time = (DateTimePicker6.Value)
             ' Times become minutes after midnight; "06:30" gives 390.
             time_rc = (60 * transfer_time.Hour + transfer_time.Minute)
-            ' time1 tracks the address of each field: entry n starts at 32 + 20n and each of its
+            ' address tracks the register of each field: entry n starts at 32 + 20n and each of its
             ' ten fields adds 2.
-            time1 = (cc1 * 20)
-            time1 = (time1 + 32)
+            address = (cc1 * 20)
+            address = (address + 32)
             RichTextBox1.Text = (RichTextBox1.Text + CStr(time_rc) + ",")
 
             DateTimePicker7.Text = Mid(str_17, 14, 5)
             duration_time = (DateTimePicker7.Value)
             time_rc = (60 * duration_time.Hour + duration_time.Minute)
-            time1 = (time1 + 2)
+            address = (address + 2)
             RichTextBox1.Text = (RichTextBox1.Text + CStr(time_rc) + ",")
 
             NumericUpDown4.Value = (Val(Mid(str_17, 22, 3)))
-            time1 = (time1 + 2)
+            address = (address + 2)
             RichTextBox1.Text = (RichTextBox1.Text + CStr(NumericUpDown4.Value) + ",")
 
             NumericUpDown6.Value = (Val(Mid(str_17, 28, 3)))
-            time1 = (time1 + 2)
+            address = (address + 2)
             RichTextBox1.Text = (RichTextBox1.Text + CStr(NumericUpDown6.Value) + ",")
 
             NumericUpDown9.Value = (Val(Mid(str_17, 34, 3)))
-            time1 = (time1 + 2)
+            address = (address + 2)
             RichTextBox1.Text = (RichTextBox1.Text + CStr(NumericUpDown9.Value) + ",")
 
             NumericUpDown8.Value = (Val(Mid(str_17, 40, 3)))
-            time1 = (time1 + 2)
+            address = (address + 2)
             RichTextBox1.Text = (RichTextBox1.Text + CStr(NumericUpDown8.Value) + ",")
 
             NumericUpDown10.Value = (Val(Mid(str_17, 46, 3)))
-            time1 = (time1 + 2)
+            address = (address + 2)
             RichTextBox1.Text = (RichTextBox1.Text + CStr(NumericUpDown10.Value) + ",")
 
             NumericUpDown11.Value = (Val(Mid(str_17, 52, 3)))
-            time1 = (time1 + 2)
+            address = (address + 2)
             RichTextBox1.Text = (RichTextBox1.Text + CStr(NumericUpDown11.Value) + ",")
 
             NumericUpDown12.Value = (Val(Mid(str_17, 58, 3)))
-            time1 = (time1 + 2)
+            address = (address + 2)
             RichTextBox1.Text = (RichTextBox1.Text + CStr(NumericUpDown12.Value) + ",")
 
             NumericUpDown13.Value = (Val(Microsoft.VisualBasic.Right(str_17, 4)))
-            time1 = (time1 + 2)
+            address = (address + 2)
             ' Each entry yields ten comma-terminated values, so the 40 entries give the 400 values
             ' Button53 sends, entry 1 landing at 52 through 70.
             RichTextBox1.Text = (RichTextBox1.Text + CStr(NumericUpDown13.Value) + ",")
@@ -440,9 +439,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button53_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button53.Click
-        Dim tmp_time As Integer
-        Dim tmp_val As Long
-        Dim text_t1 As String
+        Dim address As Integer
+        Dim valueIndex As Long
+        Dim valueText As String
         Dim text_source() As String
         Dim real_len As Integer
 
@@ -464,23 +463,23 @@ Partial Public Class Form1
         ReDim Preserve text_source(real_len)
 
 
-        tmp_time = 0
+        address = 0
 
         VCircularProgressBar1.Maximum = text_source.Length - 1
         VCircularProgressBar1.Minimum = 0
 
-        For tmp_val = 0 To text_source.Length - 1
+        For valueIndex = 0 To text_source.Length - 1
 
-            VCircularProgressBar1.Value = CInt(tmp_val)
+            VCircularProgressBar1.Value = valueIndex
             VCircularProgressBar1.Update()
 
-            text_t1 = text_source(tmp_val)
+            valueText = text_source(valueIndex)
 
-            tmp_time = (CInt(tmp_val * 2))
-            tmp_time = (tmp_time + 32)
+            address = (valueIndex * 2)
+            address = (address + 32)
             ' Value k of the list goes to address 32 + 2k, so the third value (k = 2) lands at 36,
             ' and 400 values fill 32 through 830. The 200 ms pause follows every single write.
-            write("#2" + Chr(13) + CStr(tmp_time) + Chr(13) + text_t1 + Chr(13))
+            write("#2" + Chr(13) + CStr(address) + Chr(13) + valueText + Chr(13))
             pause(200)
             RTB1.Text = "PAR scenario uploading process. Please wait..."
 
@@ -500,7 +499,6 @@ Partial Public Class Form1
 
     Private Sub Button55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button55.Click
         Dim i As Integer
-        Dim strum As String
         Dim myStream As IO.StreamWriter
         Dim saveFileDialog1 As New SaveFileDialog()
         Dim mode As Byte

@@ -247,9 +247,7 @@ Partial Public Class Form1
         write("#2" & vbCr & 948 & vbCr & 1 & vbCr)
         write("#2" & vbCr & 940 & vbCr & 0 & vbCr)
         CheckBox5.Checked = True
-        ' This local rx hides the form-level rx field inside this method.
-        Dim rx As String = Me.RichTextBox2.Text
-        Dim lines() As String = Split(rx, ",")
+        Dim lines() As String = Split(Me.RichTextBox2.Text, ",")
         Dim index As Integer = -1
 
         ' Drops empty entries in place and keeps their order. For "5,,7," the array becomes

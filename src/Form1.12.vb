@@ -11,35 +11,35 @@ Partial Public Class Form1
 
 
         Dim whole_text As String
-        Dim st As String
+        Dim entry As String
         Dim arr() As String
 
-        Dim a As Integer
+        Dim address As Integer
         Dim t As Long
-        Dim u As Integer
-        Dim v As Integer
+        Dim i As Integer
+        Dim last As Integer
 
 
         whole_text = RichTextBox3.Text
 
         ' Empty entries, such as those from ",," or a trailing comma, are compacted out in place.
-        ' v never passes u, so no entry is overwritten before it is read. Entries are not trimmed,
-        ' so a lone space still counts as an entry.
+        ' last never passes i, so no entry is overwritten before it is read. Entries are not
+        ' trimmed, so a lone space still counts as an entry.
         arr = Split(whole_text, ",")
-        v = -1
-        For u = 0 To arr.Length - 1
-            If arr(u) <> "" Then
-                v += 1
-                arr(v) = arr(u)
+        last = -1
+        For i = 0 To arr.Length - 1
+            If arr(i) <> "" Then
+                last += 1
+                arr(last) = arr(i)
             End If
         Next
 
-        ' This shrinks arr to the v+1 kept entries, so the loop and the progress range count only
-        ' those.
-        ReDim Preserve arr(v)
+        ' This shrinks arr to the last+1 kept entries, so the loop and the progress range count
+        ' only those.
+        ReDim Preserve arr(last)
 
 
-        a = 0
+        address = 0
 
         VProgressBar2.Maximum = arr.Length - 1
         VProgressBar2.Minimum = 0
@@ -50,14 +50,14 @@ Partial Public Class Form1
 
             VProgressBar2.Update()
 
-            st = arr(t)
+            entry = arr(t)
 
             ' Entry t goes to address 32 + 2*t, so five entries land on 32, 34, 36, 38 and 40,
             ' every second address.
-            a = t * 2
-            a = a + 32
+            address = t * 2
+            address = address + 32
 
-            write("#2" & vbCr & a & vbCr & st & vbCr) '' unmount parameter
+            write("#2" & vbCr & address & vbCr & entry & vbCr) '' unmount parameter
             pause(200)
 
             RTB1.Text = "BALI PAR Program unmounting procedure started.. Please wait..."
@@ -124,16 +124,16 @@ Partial Public Class Form1
     Private Sub VTrackBar21_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VTrackBar21.ValueChanged
 
 
-        Dim b As Byte
+        Dim percent As Byte
 
-        b = VTrackBar21.Value / 2.5
+        percent = VTrackBar21.Value / 2.5
 
 
-        NumericUpDown14.Value = b
+        NumericUpDown14.Value = percent
 
         If SerialPort1.IsOpen Then
             If CheckBox3.Enabled = True Then
-                ' The raw track bar value is sent, not the scaled b.
+                ' The raw track bar value is sent, not the scaled percent.
                 write("#2" & vbCr & 966 & vbCr & VTrackBar21.Value & vbCr)
             End If
         End If
@@ -147,26 +147,26 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Button59_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button59.Click
 
-        Dim num As Integer
+        Dim reply As Integer
 
         write("#1" & vbCr & 996 & vbCr) ''start value hour minutes
         ' Val returns 0 when rx does not start with a number, so a missing reply shows as 00:00,
         ' or as an unchecked box.
-        num = Val(rx)
+        reply = Val(rx)
         ' str_time is read right after each conversion, before the next call reuses it.
-        convert_int_time(num)
+        convert_int_time(reply)
         DateTimePicker10.Text = str_time
 
         write("#1" & vbCr & 998 & vbCr) ''stop value hour minutes
-        num = Val(rx)
-        convert_int_time(num)
+        reply = Val(rx)
+        convert_int_time(reply)
         DateTimePicker11.Text = str_time
 
 
         write("#1" & vbCr & 994 & vbCr) ''enable singular pulse daily
-        num = Val(rx)
+        reply = Val(rx)
 
-        If num = 1 Then
+        If reply = 1 Then
             CheckBox6.Checked = True
         Else
             CheckBox6.Checked = False
@@ -204,7 +204,7 @@ Partial Public Class Form1
     Private Sub CheckBox8_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox8.CheckedChanged
 
 
-        Dim a, b, c, d As Integer
+        Dim ramp_up_end, ramp_down_end, start_min, stop_min As Integer
 
         If Not CheckBox8.Checked Then
 
@@ -222,28 +222,29 @@ Partial Public Class Form1
 
 
             convert_time_int(DateTimePicker1.Text)
-            c = int_time
+            start_min = int_time
 
 
-            ' For example, a start of 08:00 is 480 and a 30-minute ramp gives a = 510. A stop of
-            ' 20:00 is 1200, giving b = 1230. The ramp down begins at the stop time.
-            a = c + NumericUpDown5.Value
+            ' For example, a start of 08:00 is 480 and a 30-minute ramp gives ramp_up_end = 510.
+            ' A stop of 20:00 is 1200, giving ramp_down_end = 1230. The ramp down begins at the stop
+            ' time.
+            ramp_up_end = start_min + NumericUpDown5.Value
 
 
             convert_time_int(DateTimePicker2.Text)
-            d = int_time
+            stop_min = int_time
 
 
-            b = d + NumericUpDown5.Value
+            ramp_down_end = stop_min + NumericUpDown5.Value
 
 
             ' Points are joined in insertion order, not sorted by X. If a ramp end passes the next
             ' time, the line runs backwards.
             Chart1.Series("UART").Points.AddXY(0, 0)
-            Chart1.Series("UART").Points.AddXY(c, 0)
-            Chart1.Series("UART").Points.AddXY(a, NumericUpDown1.Value)
-            Chart1.Series("UART").Points.AddXY(d, NumericUpDown1.Value)
-            Chart1.Series("UART").Points.AddXY(b, 0)
+            Chart1.Series("UART").Points.AddXY(start_min, 0)
+            Chart1.Series("UART").Points.AddXY(ramp_up_end, NumericUpDown1.Value)
+            Chart1.Series("UART").Points.AddXY(stop_min, NumericUpDown1.Value)
+            Chart1.Series("UART").Points.AddXY(ramp_down_end, 0)
             Chart1.Series("UART").Points.AddXY(1440, 0)
 
             Chart1.Series("UART").ChartType = DataVisualization.Charting.SeriesChartType.Line
@@ -402,7 +403,6 @@ Partial Public Class Form1
     Private Sub Button61_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button61.Click
 
 
-        Dim a382 As Integer = 0
         Dim a1 As Integer
         Dim a2 As Integer
         Dim a3 As Integer
@@ -429,8 +429,6 @@ Partial Public Class Form1
         Dim a24 As Integer
         Dim a25 As Integer
         Dim a26 As Integer
-
-        Dim a30 As Integer = 0
 
         Dim max As Integer
 
