@@ -35,7 +35,7 @@ Partial Public Class Form1
         Chart2.ChartAreas("ChartArea1").AxisX.MinorGrid.Interval = 180
         Chart2.ChartAreas("ChartArea1").AxisX.MajorGrid.Interval = 1440
 
-        Dim white, blue1, blue2, blue3, uv, orange, green, red, yellow, time As Integer
+        Dim white, blue1, blue2, blue3, uv, orange, green, red, yellow As Integer
         Dim batch As String
         Dim time2 As Byte = 0
         Dim x As Byte = 0
@@ -107,7 +107,6 @@ Partial Public Class Form1
                     red = CInt(NumericUpDown13.Value)
                     Chart2.Series("red").Points.AddXY(s2, red)
                 End If
-                time = s2
             End If
         Next
     End Sub
@@ -302,16 +301,16 @@ Partial Public Class Form1
         VProgressBar1.Minimum = 2
         VProgressBar1.Maximum = 1224
         GroupBox27.Text = "Memory backup progress"
-        Dim t As Integer = 2
-        While t <= 1024
-            VProgressBar1.Value = t
+        Dim address As Integer = 2
+        While address <= 1024
+            VProgressBar1.Value = address
             VProgressBar1.Refresh()
             ' Reads lamp memory at even addresses 2, 4 … 1024, which is 512 requests. After each
             ' request the current rx text is appended to RichTextBox5 as one comma-terminated
             ' entry.
-            write("" & "#1" & Chr(13) & t & Chr(13))
+            write("#1" & Chr(13) & address & Chr(13))
             RichTextBox5.Text = RichTextBox5.Text + rx + ","
-            t = t + 2
+            address = address + 2
         End While
         RTB1.Text = RTB1.Text & "Memory backup is finished.." & Chr(13) & "After file export application will shutdown - please start it again" & Chr(13) & " Preparing for file export.." & Chr(13)
         RTB1.Refresh()
@@ -347,7 +346,7 @@ Partial Public Class Form1
     ''' Loads an .mbf backup and writes its entries back into lamp memory one address at a time.
     ''' </summary>
     Private Sub Button78_Click(sender As Object, e As EventArgs) Handles Button78.Click
-        Dim strText As String
+        Dim entry As String
 
         Dim Open As OpenFileDialog = New OpenFileDialog()
         RichTextBox5.Clear()
@@ -356,21 +355,20 @@ Partial Public Class Form1
         Open.Title = "Open backup file"
         Open.ShowDialog(Me)
         'when the user selects file from file dialog the code will check if the file exist and try to open it
-        Dim ioSW As StreamReader
+        Dim reader As StreamReader
         Try
             Open.OpenFile().Close()
-            ioSW = File.OpenText(Open.FileName)
-            RichTextBox5.Rtf = ioSW.ReadToEnd
+            reader = File.OpenText(Open.FileName)
+            RichTextBox5.Rtf = reader.ReadToEnd
         Catch ex As Exception
             ' A cancelled dialog or a file that can't be read restores nothing.
             If Open.FileName <> "" Then MsgBox(ex.Message, MsgBoxStyle.Critical)
             Exit Sub
         Finally
-            If ioSW IsNot Nothing Then ioSW.Close()
+            If reader IsNot Nothing Then reader.Close()
         End Try
         RichTextBox5.Update()
 
-        strText = RichTextBox5.Text
         Dim source As String = RichTextBox5.Text
         ' Splits on commas and packs the non-empty entries to the front, so empty entries, such as
         ' the one after the trailing comma, are dropped. With no entries at all, count stays -1
@@ -384,7 +382,7 @@ Partial Public Class Form1
             End If
         Next
         ReDim Preserve result(count)
-        Dim ss As Integer = 0
+        Dim address As Integer = 0
 
         VProgressBar1.Maximum = 511
         VProgressBar1.Minimum = 0
@@ -393,10 +391,10 @@ Partial Public Class Form1
         For x As Long = 0 To Math.Min(511, result.Length - 1)
             VProgressBar1.Value = x
             VProgressBar1.Update()
-            strText = result(x)
-            ss = x * 2
-            ss = ss + 2
-            write("" & "#2" & Chr(13) & ss & Chr(13) & strText & Chr(13))
+            entry = result(x)
+            address = x * 2
+            address = address + 2
+            write("#2" & Chr(13) & address & Chr(13) & entry & Chr(13))
             RTB1.Text = "Sending backup file to lamp memory..." & Chr(13)
         Next x
         RTB1.Text = "Lamp configuration successfully restored!"
@@ -406,11 +404,11 @@ Partial Public Class Form1
     Private Sub Button63_Click(sender As Object, e As EventArgs) Handles Button63.Click
         ' Uses the same "#2" write command as restore, with address 1032 and value 0. Button64
         ' sends 1 to the same address.
-        write("" & "#2" & Chr(13) & 1032 & Chr(13) & 0 & Chr(13))
+        write("#2" & Chr(13) & 1032 & Chr(13) & 0 & Chr(13))
     End Sub
 
     Private Sub Button64_Click(sender As Object, e As EventArgs) Handles Button64.Click
-        write("" & "#2" & Chr(13) & 1032 & Chr(13) & 1 & Chr(13))
+        write("#2" & Chr(13) & 1032 & Chr(13) & 1 & Chr(13))
     End Sub
 
     Private Sub Button67_Click(sender As Object, e As EventArgs) Handles Button67.Click
@@ -420,11 +418,10 @@ Partial Public Class Form1
             MsgBox("Select item!")
         Else
             Dim selected As Integer = ListBox1.SelectedIndex + 1
-            Dim Index As String = ListBox1.SelectedItem.ToString()
             RTB1.Text = RTB1.Text & " pozycja:" & selected
             read_item()
             Dim ss As String
-            Dim x As Integer, t As Integer, h As String, b As Integer, c As String
+            Dim x As Integer, h As String, b As Integer, c As String
             ' Rows from the selected one (index selected - 1) to 38 are copied one place down and
             ' renumbered to their new index plus one. The last copy writes index 39, so the list
             ' must hold 40 rows.
@@ -460,11 +457,9 @@ Partial Public Class Form1
             MsgBox("Select item!")
         Else
             Dim selected As Integer = ListBox1.SelectedIndex + 1 'numer wierszea
-            Dim Index As String = ListBox1.SelectedItem.ToString() 'zawartość wiersza
-            Dim l As Byte = 1
             RTB1.Text = RTB1.Text & " pozycja:" & selected
             read_item()
-            Dim ss As String, c As String, b As Integer, h As String, cc As String
+            Dim ss As String, c As String, h As String
             Dim x As Integer
             ' Each row after the selected one (index selected - 1) moves up one place over it and
             ' is renumbered. Mid(h, 3, 71) keeps everything after the 2-digit number.
@@ -473,11 +468,6 @@ Partial Public Class Form1
                 ss = Mid(h, 3, 71)
                 c = Format(x + 1, "00") & ss
                 ListBox1.Items(x) = c
-
-                If l = 1 Then
-                    cc = c
-                    l = 0
-                End If
 
             Next
             ' After the loop, x is 39, so the vacated last row is refilled from the edit controls
@@ -508,10 +498,10 @@ Partial Public Class Form1
             MsgBox("Select item!")
         Else
             Dim selected As Integer = ListBox1.SelectedIndex + 1 'numer wierszea
-            Dim Index As String = ListBox1.SelectedItem.ToString() 'zawartość wiersza
+            Dim row_text As String = ListBox1.SelectedItem.ToString() 'zawartość wiersza
             Dim ss As String, h, m, s As Integer, hh, mm, r As String
-            hh = Mid(Index, 14, 2)
-            mm = Mid(Index, 17, 2)
+            hh = Mid(row_text, 14, 2)
+            mm = Mid(row_text, 17, 2)
             h = CInt(Val(hh))
             ' The new row starts and ends one minute after the selected row's end. For example, an
             ' end of "06:30" gives "06:31   06:31", "10:59" gives "11:00" and "23:59" gives "00:00".

@@ -47,7 +47,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Button69_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button69.Click
         Dim d1, d2, d3, d4 As Date
-        Dim tt1, tt2, tt3, tt4 As TimeSpan
         Dim days_diff1, days_diff2, days_diff3, days_diff4 As Long
 
 
@@ -61,29 +60,25 @@ Partial Public Class Form1
         Dim prog_min1, prog_min2, prog_min3, prog_min4 As Integer
 
 
-        p1 = CDate(DateTimePicker12.Value)
+        p1 = DateTimePicker12.Value
         d1 = New Date(2013, 1, 1)
 
         days_diff1 = DateDiff(DateInterval.Day, p1, DateTime.Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
-        tt1 = Today.Subtract(p1)
 
 
-        p2 = CDate(DateTimePicker13.Value)
+        p2 = DateTimePicker13.Value
         d2 = New Date(2013, 1, 1)
         days_diff2 = DateDiff(DateInterval.Day, p2, DateTime.Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
-        tt2 = Today.Subtract(p2)
 
 
-        p3 = CDate(DateTimePicker14.Value)
+        p3 = DateTimePicker14.Value
         d3 = New Date(2013, 1, 1)
         days_diff3 = DateDiff(DateInterval.Day, p3, DateTime.Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
-        tt3 = Today.Subtract(p3)
 
 
-        p4 = CDate(DateTimePicker15.Value)
+        p4 = DateTimePicker15.Value
         d4 = New Date(2013, 1, 1)
         days_diff4 = DateDiff(DateInterval.Day, p4, DateTime.Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
-        tt4 = Today.Subtract(p4)
 
 
         write("#1" + CStr(Chr(13)) + CStr(1100) + CStr(Chr(13)))
@@ -93,22 +88,22 @@ Partial Public Class Form1
         end_time = CInt(Val(rx))
 
         '--------------------------------------------------------------------------
-        prog_diff1 = p1.Subtract(d1.AddDays(-1)).Days 'ok!!!
+        prog_diff1 = p1.Subtract(d1.AddDays(-1)).Days
         If (CheckBox21.Enabled = True) Then
             write("#2" + CStr(Chr(13)) + "2200" + CStr(Chr(13)) + CStr(prog_diff1) + CStr(Chr(13)))
         End If
 
-        prog_diff2 = p2.Subtract(d2.AddDays(-1)).Days 'ok!!!
+        prog_diff2 = p2.Subtract(d2.AddDays(-1)).Days
         If (CheckBox22.Enabled = True) Then
             write("#2" + CStr(Chr(13)) + "2202" + CStr(Chr(13)) + CStr(prog_diff2) + CStr(Chr(13)))
         End If
 
-        prog_diff3 = p3.Subtract(d3.AddDays(-1)).Days 'ok!!!
+        prog_diff3 = p3.Subtract(d3.AddDays(-1)).Days
         If (CheckBox23.Enabled = True) Then
             write("#2" + CStr(Chr(13)) + "2204" + CStr(Chr(13)) + CStr(prog_diff3) + CStr(Chr(13)))
         End If
 
-        prog_diff4 = p4.Subtract(d4.AddDays(-1)).Days 'ok!!!
+        prog_diff4 = p4.Subtract(d4.AddDays(-1)).Days
         If (CheckBox24.Enabled = True) Then
             write("#2" + CStr(Chr(13)) + "2206" + CStr(Chr(13)) + CStr(prog_diff4) + CStr(Chr(13)))
         End If
@@ -223,7 +218,6 @@ Partial Public Class Form1
 
 
         Dim d1, d2, d3, d4 As Date
-        Dim tt1, tt2, tt3, tt4 As TimeSpan
         Dim days_diff1, days_diff2, days_diff3, days_diff4 As Long
 
 
@@ -284,29 +278,25 @@ Partial Public Class Form1
         '========================
         '========================
 
-        p1 = CDate(DateTimePicker12.Value)
+        p1 = DateTimePicker12.Value
         d1 = New Date(2013, 1, 1)
 
         days_diff1 = DateDiff(DateInterval.Day, p1, DateTime.Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
-        tt1 = Today.Subtract(p1)
 
 
-        p2 = CDate(DateTimePicker13.Value)
+        p2 = DateTimePicker13.Value
         d2 = New Date(2013, 1, 1)
         days_diff2 = DateDiff(DateInterval.Day, p2, DateTime.Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
-        tt2 = Today.Subtract(p2)
 
 
-        p3 = CDate(DateTimePicker14.Value)
+        p3 = DateTimePicker14.Value
         d3 = New Date(2013, 1, 1)
         days_diff3 = DateDiff(DateInterval.Day, p3, DateTime.Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
-        tt3 = Today.Subtract(p3)
 
 
-        p4 = CDate(DateTimePicker15.Value)
+        p4 = DateTimePicker15.Value
         d4 = New Date(2013, 1, 1)
         days_diff4 = DateDiff(DateInterval.Day, p4, DateTime.Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
-        tt4 = Today.Subtract(p4)
 
 
         write("#1" + CStr(Chr(13)) + CStr(1100) + CStr(Chr(13)))
@@ -379,82 +369,82 @@ Partial Public Class Form1
 
     Private Sub Button70_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button70.Click
 
-        Dim cc, cc2, cc4, cc5 As Byte
-        Dim tv As Integer
+        Dim clouds_on, transition, cloud_speed, cloud_cover As Byte
+        Dim minutes As Integer
 
         write("#1" + CStr(Chr(13)) + CStr(936) + CStr(Chr(13)))
         ' Val returns a Double, and the implicit conversion to Byte rounds it. A reply outside 0
         ' to 255 throws OverflowException, and one outside the track bar range throws
         ' ArgumentOutOfRangeException.
-        cc5 = Val(rx)
-        TrackBar1.Value = cc5
+        cloud_cover = Val(rx)
+        TrackBar1.Value = cloud_cover
         TrackBar1.Update()
 
         ' A value of 0, or 100 and above, matches no band and leaves the previous label text in
         ' place.
         If (TrackBar1.Value > 0 And TrackBar1.Value < 20) Then
-            Label118.Text = CStr("negligible")
+            Label118.Text = "negligible"
         End If
         If (TrackBar1.Value >= 20 And TrackBar1.Value < 40) Then
-            Label118.Text = CStr("weak")
+            Label118.Text = "weak"
         End If
         If (TrackBar1.Value >= 40 And TrackBar1.Value < 60) Then
-            Label118.Text = CStr("moderate")
+            Label118.Text = "moderate"
         End If
         If (TrackBar1.Value >= 60 And TrackBar1.Value < 80) Then
-            Label118.Text = CStr("strong")
+            Label118.Text = "strong"
         End If
         If (TrackBar1.Value >= 80 And TrackBar1.Value < 100) Then
-            Label118.Text = CStr("overcast")
+            Label118.Text = "overcast"
         End If
 
 
         write("#1" + CStr(Chr(13)) + CStr(938) + CStr(Chr(13)))
-        cc4 = Val(rx)
-        TrackBar2.Value = cc4
+        cloud_speed = Val(rx)
+        TrackBar2.Value = cloud_speed
         TrackBar2.Update()
         Label117.Text = CStr(TrackBar2.Value)
 
 
         write("#1" + CStr(Chr(13)) + CStr(968) + CStr(Chr(13)))
-        cc2 = Val(rx)
-        RTB1.Text = cc2
+        transition = Val(rx)
+        RTB1.Text = transition
         ' Replies other than 1, 2 or 3 leave ComboBox5 showing whatever it had before.
-        If cc2 = 1 Then
-            ComboBox5.Text = CStr("Fast Cloud Transition")
+        If transition = 1 Then
+            ComboBox5.Text = "Fast Cloud Transition"
         End If
-        If cc2 = 2 Then
-            ComboBox5.Text = CStr("Slow Cloud Transition")
+        If transition = 2 Then
+            ComboBox5.Text = "Slow Cloud Transition"
         End If
-        If cc2 = 3 Then
-            ComboBox5.Text = CStr("Custom Cloud Transition")
+        If transition = 3 Then
+            ComboBox5.Text = "Custom Cloud Transition"
         End If
 
 
         write("#1" + CStr(Chr(13)) + CStr(934) + CStr(Chr(13)))
-        cc = Val(rx)
+        clouds_on = Val(rx)
         ' Any reply other than 0 or 1 leaves the checkbox as it was.
-        If cc = 1 Then
+        If clouds_on = 1 Then
             VCheckBox2.Checked = True
             VCheckBox2.Update()
         End If
-        If cc = 0 Then
+        If clouds_on = 0 Then
             VCheckBox2.Checked = False
             VCheckBox2.Update()
         End If
 
 
         write("#1" + CStr(Chr(13)) + CStr(1036) + CStr(Chr(13)))
-        tv = CInt(Val(rx))
+        minutes = CInt(Val(rx))
 
         ' convert_int_time leaves its result in the shared str_time, so it is read straight after
         ' each call, before the next conversion overwrites it.
-        convert_int_time(tv)
+        convert_int_time(minutes)
         DateTimePicker16.Text = (str_time)
 
         write("#1" + CStr(Chr(13)) + CStr(1038) + CStr(Chr(13)))
-        tv = CInt(Val(rx))
-        convert_int_time(tv)
+        minutes = CInt(Val(rx))
+        convert_int_time(minutes)
         DateTimePicker17.Text = (str_time)
 
     End Sub
@@ -564,16 +554,16 @@ Partial Public Class Form1
 
         ' The first request ends with two carriage returns and the second with one. The three
         ' second pause separates them.
-        tx_request = System.Text.Encoding.ASCII.GetBytes("#100" + CStr(CChar(Chr(13))) + CStr(CChar(Chr(13))))
+        tx_request = System.Text.Encoding.ASCII.GetBytes("#100" + CStr(Chr(13)) + CStr(Chr(13)))
         stream_dev.Write(tx_request, 0, tx_request.Length)
 
         pause(1000 * 3)
 
-        RTB1.Text = RTB1.Text + "Sending RESET request to TCP port... " + CStr(CChar(Chr(13)))
+        RTB1.Text = RTB1.Text + "Sending RESET request to TCP port... " + CStr(Chr(13))
         RTB1.Refresh()
 
 
-        tx_request = System.Text.Encoding.ASCII.GetBytes("#100" + CStr(CChar(Chr(13))))
+        tx_request = System.Text.Encoding.ASCII.GetBytes("#100" + CStr(Chr(13)))
         stream_dev.Write(tx_request, 0, tx_request.Length)
 
         ' ReDim takes an upper bound, so the buffer holds ReceiveBufferSize + 1 bytes. Bytes the
@@ -581,7 +571,7 @@ Partial Public Class Form1
         ReDim bufer1(tcpClient.ReceiveBufferSize)
 
         ' Read blocks until the host sends something or closes the connection.
-        stream_dev.Read(bufer1, 0, CInt(tcpClient.ReceiveBufferSize))
+        stream_dev.Read(bufer1, 0, tcpClient.ReceiveBufferSize)
 
         returned_string = System.Text.Encoding.ASCII.GetString(bufer1)
         RTB1.Text = "Host returned: " + returned_string
@@ -605,7 +595,7 @@ Partial Public Class Form1
             bufer2 = System.Text.Encoding.ASCII.GetBytes("{")
             stream_dev.Write(bufer2, 0, bufer2.Length)
 
-            stream_dev.Read(bufer1, 0, CInt(tcpClient.ReceiveBufferSize))
+            stream_dev.Read(bufer1, 0, tcpClient.ReceiveBufferSize)
 
         Loop While tcpClient.ReceiveBufferSize <= 0
 
@@ -650,14 +640,14 @@ Partial Public Class Form1
 
         ' If either capability is missing, the request is not sent and the client is closed.
         If stream_dev.CanWrite And stream_dev.CanRead Then
-            Dim tx5() As Byte
-            tx5 = System.Text.Encoding.ASCII.GetBytes("#100" + CStr(CChar(Chr(13))))
+            Dim tx_request() As Byte
+            tx_request = System.Text.Encoding.ASCII.GetBytes("#100" + CStr(Chr(13)))
 
-            stream_dev.Write(tx5, 0, tx5.Length)
+            stream_dev.Write(tx_request, 0, tx_request.Length)
 
             ReDim bufer1(tcpClient.ReceiveBufferSize)
 
-            stream_dev.Read(bufer1, 0, CInt(tcpClient.ReceiveBufferSize))
+            stream_dev.Read(bufer1, 0, tcpClient.ReceiveBufferSize)
 
             Dim returned_string As String = System.Text.Encoding.ASCII.GetString(bufer1)
             RTB1.Text = "Host returned: " + returned_string
@@ -722,10 +712,8 @@ Partial Public Class Form1
         write("#2" + CStr(Chr(13)) + CStr(1738) + CStr(Chr(13)) + CStr(hr) + CStr(Chr(13)))
         write("#2" + CStr(Chr(13)) + CStr(1740) + CStr(Chr(13)) + CStr(mt) + CStr(Chr(13)))
         write("#2" + CStr(Chr(13)) + CStr(1742) + CStr(Chr(13)) + CStr(sd) + CStr(Chr(13)))
-        Dim my_time_s As String
         ' Seconds since midnight: 13:05:20 gives 46800 + 300 + 20 = 47120.
-        my_time_s = CStr(3600 * hr + 60 * mt + sd)
-        write("#2" + CStr(Chr(13)) + CStr(1748) + CStr(Chr(13)) + CStr(my_time_s) + CStr(Chr(13)))
+        write("#2" + CStr(Chr(13)) + CStr(1748) + CStr(Chr(13)) + CStr(3600 * hr + 60 * mt + sd) + CStr(Chr(13)))
     End Sub
 
 

@@ -36,62 +36,61 @@ Partial Public Class Form1
         Dim cur_sd As Integer = Val(rx)
         ' Device clock as seconds of the day, e.g. 10:00:00 gives 36000. The Int64 cur_hr makes
         ' the product Long, and the sum must still fit in Integer.
-        Dim puffer2 As Integer = (3600 * cur_hr) + (60 * cur_mt) + cur_sd
-        Label302.Text = puffer2
+        Dim lamp_secs As Integer = (3600 * cur_hr) + (60 * cur_mt) + cur_sd
+        Label302.Text = lamp_secs
         Label302.Update()
 
         ' hr, mt and sd are class fields set elsewhere; this puts that stored time into the same
         ' seconds-of-day form, e.g. 09:59:00 gives 35940.
-        Dim puffer3 As Integer = (3600 * hr) + (60 * mt) + sd
-        Label301.Text = puffer3
+        Dim pc_secs As Integer = (3600 * hr) + (60 * mt) + sd
+        Label301.Text = pc_secs
         Label301.Update()
 
         ' The subtraction works on label text, which VB converts to numbers here, so Label300 to
         ' Label302 must already hold the values above and these lines cannot move ahead of them.
         ' Example: 36000 - 35940 = 60.
         Label303.Text = Label302.Text - Label301.Text ' this is the time in the program when the measurement actually started
-        Dim puffer4 As Integer = Label303.Text
+        Dim drift As Integer = Label303.Text
 
         ' A negative value means the device clock reads earlier than the stored time, which also
         ' happens once the device clock has passed midnight since then. Label299, Label304 and
         ' Label316 then keep their earlier values, so Button86 would still send the previous
         ' result.
-        If puffer4 < 0 Then
+        If drift < 0 Then
             Me.RTB1.Text = "Read settings again. Check procedure started!"
             Exit Sub
         End If
 
         ' this has to be subtracted from the delta t between measuremens to compute the actual information
-        Dim diff As Integer = Label301.Text - Label300.Text
-        Label316.Text = diff
+        Dim elapsed As Integer = Label301.Text - Label300.Text
+        Label316.Text = elapsed
 
-        Dim delta_t As Integer = Label301.Text - Label300.Text
         ' With no time between the two, there is nothing to measure yet.
-        If diff = 0 Then
+        If elapsed = 0 Then
             Me.RTB1.Text = "Read settings again. Check procedure started!"
             Exit Sub
         End If
-        ' Example: puffer3 35940 and reg_1748 21540 give diff 14400 and perHour 6. perHour is a
+        ' Example: pc_secs 35940 and reg_1748 21540 give elapsed 14400 and per_day 6. per_day is a
         ' String, so the quotient goes through text in the current culture before the multiply,
         ' and a non-integral quotient keeps its fraction.
-        Dim perHour As String = 86400 / diff
-        ' The Double product is rounded into the Integer, e.g. 60 * 6 = 360. A negative diff makes
-        ' this negative as well.
-        puffer4 = puffer4 * perHour
+        Dim per_day As String = 86400 / elapsed
+        ' The Double product is rounded into the Integer, e.g. 60 * 6 = 360. A negative elapsed
+        ' makes this negative as well.
+        drift = drift * per_day
 
         ' FormatNumber with 0 digits rounds again and returns text, which is converted back to
         ' Integer here and to numbers again by the \ and Mod below.
-        puffer4 = FormatNumber(puffer4, 0)
-        Dim first_n As String = puffer4
+        drift = FormatNumber(drift, 0)
+        Dim drift_text As String = drift
         ' Whole sixties and remainder: 360 gives 6 and 0, and 125 gives 2 and 5. Both truncate
         ' toward zero, so a negative result such as -125 gives -2 and -5.
-        Dim puffer5 As Integer = first_n \ 60
-        Dim puffer6 As Integer = first_n Mod 60
+        Dim correction_min As Integer = drift_text \ 60
+        Dim correction_sec As Integer = drift_text Mod 60
 
         ' Label299 and Label304 are what Button86 sends, so they carry the result from this
         ' handler to that one.
-        Label299.Text = puffer5
-        Label304.Text = puffer6
+        Label299.Text = correction_min
+        Label304.Text = correction_sec
 
         Label299.Update()
         Label304.Update()
@@ -102,8 +101,8 @@ Partial Public Class Form1
     Private Sub Button86_Click(sender As Object, e As EventArgs) Handles Button86.Click
         ' Writes follow "#2", CR, register, CR, value, CR. The label texts go out as they stand;
         ' if Button85 has not produced a result, whatever the labels hold is written.
-        write("#2" + vbCr + "1040" + vbCr + CStr(Label299.Text) + vbCr)
-        write("#2" + vbCr + "1042" + vbCr + CStr(Label304.Text) + vbCr)
+        write("#2" + vbCr + "1040" + vbCr + Label299.Text + vbCr)
+        write("#2" + vbCr + "1042" + vbCr + Label304.Text + vbCr)
     End Sub
 
     Private Sub Button88_Click(sender As Object, e As EventArgs) Handles Button88.Click
