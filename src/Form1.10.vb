@@ -440,8 +440,8 @@ Partial Public Class Form1
 
     Private Sub Button53_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button53.Click
         Dim address As Integer
-        Dim valueIndex As Long
-        Dim valueText As String
+        Dim value_index As Long
+        Dim value_text As String
         Dim text_source() As String
         Dim real_len As Integer
 
@@ -468,18 +468,18 @@ Partial Public Class Form1
         VCircularProgressBar1.Maximum = text_source.Length - 1
         VCircularProgressBar1.Minimum = 0
 
-        For valueIndex = 0 To text_source.Length - 1
+        For value_index = 0 To text_source.Length - 1
 
-            VCircularProgressBar1.Value = valueIndex
+            VCircularProgressBar1.Value = value_index
             VCircularProgressBar1.Update()
 
-            valueText = text_source(valueIndex)
+            value_text = text_source(value_index)
 
-            address = (valueIndex * 2)
+            address = (value_index * 2)
             address = (address + 32)
             ' Value k of the list goes to address 32 + 2k, so the third value (k = 2) lands at 36,
             ' and 400 values fill 32 through 830. The 200 ms pause follows every single write.
-            write("#2" + Chr(13) + CStr(address) + Chr(13) + valueText + Chr(13))
+            write("#2" + Chr(13) + CStr(address) + Chr(13) + value_text + Chr(13))
             pause(200)
             RTB1.Text = "PAR scenario uploading process. Please wait..."
 

@@ -17,26 +17,26 @@ Partial Public Class Form1
         Dim address As Integer
         Dim t As Long
         Dim i As Integer
-        Dim last As Integer
+        Dim last_kept As Integer
 
 
         whole_text = RichTextBox3.Text
 
         ' Empty entries, such as those from ",," or a trailing comma, are compacted out in place.
-        ' last never passes i, so no entry is overwritten before it is read. Entries are not
+        ' last_kept never passes i, so no entry is overwritten before it is read. Entries are not
         ' trimmed, so a lone space still counts as an entry.
         arr = Split(whole_text, ",")
-        last = -1
+        last_kept = -1
         For i = 0 To arr.Length - 1
             If arr(i) <> "" Then
-                last += 1
-                arr(last) = arr(i)
+                last_kept += 1
+                arr(last_kept) = arr(i)
             End If
         Next
 
-        ' This shrinks arr to the last+1 kept entries, so the loop and the progress range count
+        ' This shrinks arr to the last_kept+1 kept entries, so the loop and the progress range count
         ' only those.
-        ReDim Preserve arr(last)
+        ReDim Preserve arr(last_kept)
 
 
         address = 0

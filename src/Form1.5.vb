@@ -22,16 +22,16 @@ Partial Public Class Form1
     Private Sub Button17_Click_1(sender As Object, e As EventArgs) Handles Button17.Click
 
         statustx()
-        Dim chosenDate As DateTime = DateTimePicker5.Value
+        Dim chosen_date As DateTime = DateTimePicker5.Value
         Dim origin As New DateTime(2000, 1, 1)
         ' Day numbers count from 2000-01-01 as day 1, because the origin is moved back one day.
         ' The origin day gives 1, and nine days after it gives 10. Button4 reverses this with
         ' AddDays(n - 1), so the two must change together.
-        Dim dayNumber = chosenDate.Subtract(origin.AddDays(-1)).Days
+        Dim day_number = chosen_date.Subtract(origin.AddDays(-1)).Days
         ' A "#2" frame is the register address followed by the value, each ended by a carriage
         ' return. A "#1" frame carries only the address, and the reply is taken from rx
         ' afterwards.
-        write("#2" & Chr(&HD) & "12" & Chr(&HD) & dayNumber & Chr(&HD))
+        write("#2" & Chr(&HD) & "12" & Chr(&HD) & day_number & Chr(&HD))
         write("#2" & Chr(&HD) & "16" & Chr(&HD) & NumericUpDown2.Value & Chr(&HD))
 
         ' Register 14 follows CheckBox7 and register 932 follows CheckBox2, each sent as 1 or 0.
@@ -56,9 +56,9 @@ Partial Public Class Form1
         End If
 
         Dim age As TimeSpan = DateTime.Today - DateTimePicker5.Value
-        Dim phaseDay As Integer = age.Days
+        Dim phase_day As Integer = age.Days
         ' The phase day runs 1..29: today and 29 days back give 29.
-        phaseDay = (phaseDay Mod 29 + 28) Mod 29 + 1
+        phase_day = (phase_day Mod 29 + 28) Mod 29 + 1
 
 
         Label52.Text = DateTimePicker5.Value
@@ -67,10 +67,10 @@ Partial Public Class Form1
         ' with a phase name.
         Label53.Text = age.Days
         Label53.Update()
-        Label55.Text = phaseDay
+        Label55.Text = phase_day
         Label55.Update()
 
-        Select Case phaseDay
+        Select Case phase_day
             Case 1
                 PictureBox2.Image = My.Resources._1
             Case 2
@@ -133,30 +133,30 @@ Partial Public Class Form1
 
         PictureBox2.Update()
 
-        Dim phaseName As String
+        Dim phase_name As String
 
-        If phaseDay = 1 Or phaseDay = 2 Or phaseDay = 3 Or phaseDay = 27 Or phaseDay = 28 Or phaseDay = 29 Then
-            phaseName = "Full moon"
-            Label53.Text = phaseName
+        If phase_day = 1 Or phase_day = 2 Or phase_day = 3 Or phase_day = 27 Or phase_day = 28 Or phase_day = 29 Then
+            phase_name = "Full moon"
+            Label53.Text = phase_name
             Label53.Update()
         End If
-        If phaseDay = 14 Or phaseDay = 15 Or phaseDay = 16 Then
+        If phase_day = 14 Or phase_day = 15 Or phase_day = 16 Then
 
-            phaseName = "New moon"
-            Label53.Text = phaseName
+            phase_name = "New moon"
+            Label53.Text = phase_name
             Label53.Update()
 
         End If
 
-        If phaseDay = 4 Or phaseDay = 5 Or phaseDay = 6 Or phaseDay = 7 Or phaseDay = 8 Or phaseDay = 9 Or phaseDay = 10 Or phaseDay = 11 Or phaseDay = 12 Or phaseDay = 13 Then
+        If phase_day = 4 Or phase_day = 5 Or phase_day = 6 Or phase_day = 7 Or phase_day = 8 Or phase_day = 9 Or phase_day = 10 Or phase_day = 11 Or phase_day = 12 Or phase_day = 13 Then
 
-            phaseName = "I quarter"
-            Label53.Text = phaseName
+            phase_name = "I quarter"
+            Label53.Text = phase_name
             Label53.Update()
         End If
-        If phaseDay = 17 Or phaseDay = 18 Or phaseDay = 19 Or phaseDay = 20 Or phaseDay = 21 Or phaseDay = 22 Or phaseDay = 23 Or phaseDay = 24 Or phaseDay = 25 Or phaseDay = 26 Then
-            phaseName = "II quarter"
-            Label53.Text = phaseName
+        If phase_day = 17 Or phase_day = 18 Or phase_day = 19 Or phase_day = 20 Or phase_day = 21 Or phase_day = 22 Or phase_day = 23 Or phase_day = 24 Or phase_day = 25 Or phase_day = 26 Then
+            phase_name = "II quarter"
+            Label53.Text = phase_name
             Label53.Update()
         End If
 
@@ -344,18 +344,18 @@ Partial Public Class Form1
         RTB1.Text = RTB1.Text & "Factory settings restored" & Chr(&HD)
         RTB1.Refresh()
 
-        Dim savedText As String = RTB1.Text
+        Dim saved_text As String = RTB1.Text
 
 
         ' The countdown goes from 30 to 0, which is 31 steps of one second. Each step rebuilds the
-        ' text from savedText, so the new number replaces the previous one instead of piling up.
-        Dim secondsLeft As Integer = 30
-        Do While secondsLeft >= 0
+        ' text from saved_text, so the new number replaces the previous one instead of piling up.
+        Dim seconds_left As Integer = 30
+        Do While seconds_left >= 0
 
-            RTB1.Text = savedText & Chr(&HD) & "Data saving in progress. Please wait..  " & secondsLeft
+            RTB1.Text = saved_text & Chr(&HD) & "Data saving in progress. Please wait..  " & seconds_left
             RTB1.Refresh()
             pause(1000)
-            secondsLeft -= 1
+            seconds_left -= 1
         Loop
         RTB1.Text = RTB1.Text & Chr(&HD) & "Done. Please restart your lamp and software.." & Chr(&HD)
         RTB1.Refresh()
@@ -367,12 +367,12 @@ Partial Public Class Form1
         ' NumericUpDown2, and flags 14, 932 and 1034 into their checkboxes.
         statustx()
         write("#1" & Chr(&HD) & 12 & Chr(&HD))   '+год +число
-        Dim dayReply As String = rx
+        Dim day_reply As String = rx
         write("#1" & Chr(&HD) & 14 & Chr(&HD))
         write("#1" & Chr(&HD) & 16 & Chr(&HD))
 
         statusrx()
-        Dim liczba As Integer = Val(dayReply)
+        Dim liczba As Integer = Val(day_reply)
         Dim origin As New DateTime(2000, 1, 1)
         ' This reverses the day number sent by Button17: day 1 is 2000-01-01, so liczba - 1 days
         ' are added. A reply Val cannot parse gives 0, which lands one day before the origin.

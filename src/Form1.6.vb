@@ -137,19 +137,19 @@ Partial Public Class Form1
         Dim arrResult() As String
         ' Starts at -1 so the first kept entry lands at index 0; after the loop it is the last
         ' kept index, or -1 when the text held no values.
-        Dim lastKept As Integer = -1
+        Dim last_kept As Integer = -1
         arrResult = Split(RichTextBox1.Text, ",")
 
         'Remove empty entries!
         For i As Integer = 0 To arrResult.Length - 1
             If arrResult(i) <> "" Then
-                lastKept += 1
-                arrResult(lastKept) = arrResult(i)
+                last_kept += 1
+                arrResult(last_kept) = arrResult(i)
             End If
         Next i
-        ' Keeps lastKept + 1 entries, e.g. "5,,7," splits into four parts and shrinks to
+        ' Keeps last_kept + 1 entries, e.g. "5,,7," splits into four parts and shrinks to
         ' {"5","7"}.
-        ReDim Preserve arrResult(lastKept)
+        ReDim Preserve arrResult(last_kept)
 
         Dim address As Integer = 0
         Dim datastr As String
@@ -186,13 +186,13 @@ Partial Public Class Form1
     Private Sub Button28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         statustx()
         write("#1" + vbCr + CStr(32) + vbCr)
-        Dim valueFrom32 As String
+        Dim value_from_32 As String
         ' Val turns the reply into a number, so a non-numeric reply is sent back as "0" and " 12x"
         ' as "12".
-        valueFrom32 = Val(rx)
+        value_from_32 = Val(rx)
 
         ' Copies the value read from address 32 into address 4.
-        write("#2" + vbCr + CStr(4) + vbCr + valueFrom32 + vbCr)
+        write("#2" + vbCr + CStr(4) + vbCr + value_from_32 + vbCr)
         statusrx()
     End Sub
 

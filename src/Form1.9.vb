@@ -377,17 +377,17 @@ Partial Public Class Form1
         ' entries. For example, "10,,20," yields "10", "", "20", "" before the empty entries are
         ' dropped.
         Dim asplit() As String = Split(RichTextBox1.Text, ",")
-        Dim lastKept As Integer = -1
+        Dim last_kept As Integer = -1
 
-        ' Moves each non-empty entry down to the next free slot, so lastKept ends as the index of
-        ' the last kept entry. "10,,20," ends with lastKept = 1. If every entry is empty, lastKept
+        ' Moves each non-empty entry down to the next free slot, so last_kept ends as the index of
+        ' the last kept entry. "10,,20," ends with last_kept = 1. If every entry is empty, last_kept
         ' stays -1.
-        For readIndex = 0 To asplit.Length - 1
-            If asplit(readIndex) <> "" Then : lastKept = lastKept + 1 : asplit(lastKept) = asplit(readIndex) : End If
+        For read_index = 0 To asplit.Length - 1
+            If asplit(read_index) <> "" Then : last_kept = last_kept + 1 : asplit(last_kept) = asplit(read_index) : End If
         Next
 
         ' Trims the array to the kept entries and keeps their original order.
-        ReDim Preserve asplit(lastKept)
+        ReDim Preserve asplit(last_kept)
         Dim Address As Integer = 0
 
         VProgressBar1.Maximum = asplit.Length - 1
