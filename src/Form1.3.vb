@@ -444,8 +444,8 @@ fw_error:
             VCircularProgressBar1.Maximum = 38
             n = 0
 
-            ' ListBox1 must already hold 39 rows, as Button8 creates, since rows are replaced by
-            ' index rather than added.
+            ' ListBox1 must already hold the 40 rows that Form1_Load and Button8 create, since rows
+            ' 0 to 38 are replaced by index rather than added.
             For k = 0 To 38
                 VCircularProgressBar1.Value = n
                 VCircularProgressBar1.Update()
@@ -552,9 +552,9 @@ fw_error:
 
         ListBox1.Items.Clear()
 
-        ' Resets the table to 39 default rows with 00:00 times and every value 100, in the column
+        ' Resets the table to 40 default rows with 00:00 times and every value 100, in the column
         ' layout read_item expects.
-        For k = 1 To 39
+        For k = 1 To 40
             row = "   00:00   00:00   "
 
             row = Format(k, "00") & row

@@ -87,9 +87,14 @@ Public Class TableTests
                    Assert.Equal(before, Rows(form))
 
                    App.Click(form.Button8)
-                   Assert.Equal(39, form.ListBox1.Items.Count)
+                   Assert.Equal(40, form.ListBox1.Items.Count)
                    Assert.Equal("01   00:00   00:00   100   100   100   100   100   100   100   100   100", form.ListBox1.Items(0))
-                   Assert.StartsWith("39   00:00   00:00   100", CStr(form.ListBox1.Items(38)))
+                   Assert.StartsWith("40   00:00   00:00   100", CStr(form.ListBox1.Items(39)))
+
+                   ' After a reset, Insert still has the last row to move into.
+                   form.ListBox1.SelectedIndex = 2
+                   App.Click(form.Button67)
+                   Assert.Equal("40", Left(CStr(form.ListBox1.Items(39)), 2))
                    App.Close(form)
                End Sub)
     End Sub
