@@ -547,49 +547,19 @@ fw_error:
     End Sub
 
     Private Sub Button8_Click_1(sender As System.Object, e As System.EventArgs) Handles Button8.Click
-        Dim row As String
-        Dim k As Byte
+        default_table()
+    End Sub
 
+    ' Fills the PAR table with its 40 default rows, 00:00 times and every value 100, in the
+    ' column layout read_item expects; Form1_Load and Reset table both start from these.
+    Private Sub default_table()
+        Dim index As Byte
         ListBox1.Items.Clear()
-
-        ' Resets the table to 40 default rows with 00:00 times and every value 100, in the column
-        ' layout read_item expects.
-        For k = 1 To 40
-            row = "   00:00   00:00   "
-
-            row = Format(k, "00") & row
-
-            row = row & Format(100, "000")
-            row = row & "   "
-
-            row = row & Format(100, "000")
-            row = row & "   "
-
-            row = row & Format(100, "000")
-            row = row & "   "
-
-            row = row & Format(100, "000")
-            row = row & "   "
-
-            row = row & Format(100, "000")
-            row = row & "   "
-
-            row = row & Format(100, "000")
-            row = row & "   "
-
-            row = row & Format(100, "000")
-            row = row & "   "
-
-            row = row & Format(100, "000")
-            row = row & "   "
-
-            row = row & Format(100, "000")
-
-            ListBox1.Items.Add(row)
-
-        Next
-
-
+        For index = 1 To 40
+            ' Each row has the two-digit slot number, two times and nine levels of three digits,
+            ' e.g. "07   00:00   00:00   100   100 ...".
+            ListBox1.Items.Add(Format(index, "00") & "   00:00" & "   00:00   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000"))
+        Next index
     End Sub
 
 End Class

@@ -95,12 +95,7 @@ errorhandler:
             ComboBox1.Items.Add(comname)
         Next comname
 
-        ListBox1.Items.Clear()
-        For index = 1 To 40
-            ' Each row has the two-digit slot number, two times and nine levels of three digits,
-            ' e.g. "07   00:00   00:00   100   100 ...".
-            ListBox1.Items.Add(Format(index, "00") & "   00:00" & "   00:00   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000") & "   " & Format(100, "000"))
-        Next index
+        default_table()
         ' Wczytanie nastawow z pliku MIREREX.ini (nastawy dla dzialania sterownika w przypadku braku komunikacji z komputerem)
 
 
